@@ -1,0 +1,221 @@
+Imports System.Threading
+Imports EPOXMLProtocolModuleSSL
+Imports EPOXMLProtocolModuleSSL.Sock
+
+Imports System.IO
+Imports System.Net
+
+
+''' <summary>
+''' Runs one request on a worker thread and hands the result back to the form through CallBackMethod
+''' via BeginInvoke.
+''' </summary>
+Public Class ProtocolThread
+    Dim CallBackMethod As CallBackProtocol
+    Dim pUserName As String
+    Dim pCertificateFile As String
+    Dim pPassword As String
+    Dim pUrl As String
+    Dim pTimeOut As Integer = 10
+    Dim pUseFireWall As Boolean = False
+    Dim aLORVATRO_R As New ArrayList()
+    Dim m_sender As ContainerControl = Nothing
+    Dim pData As String
+    Dim pLORVATRO_H As New ArrayList()
+    Dim pStartDate As Date
+    Dim pCreateNEw As Boolean
+    Dim pMethod As eMethod
+    Dim pIsText As Boolean
+    Dim pHttpText As String
+    Dim pCharSet As String
+    Dim pFileName As String
+
+    ''' <summary>
+    ''' Stores the caller's header list by reference, not as a copy, so the caller must not change
+    ''' it while the thread runs.
+    ''' </summary>
+    Sub New(ByVal sender As ContainerControl, ByVal Username As String, ByVal Password As String, ByVal Url As String, ByVal TimeOut As Integer, ByVal useFireWall As Boolean, ByVal CertificateFile As String, ByVal aLORVATRO_H As ArrayList, ByVal StartDate As Date, ByVal CreateNew As Boolean, ByVal data As String, ByVal Method As eMethod, ByVal IsText As Boolean, ByVal FileName As String, ByVal HttpText As String, ByVal cb As CallBackProtocol)
+
+        Me.pIsText = IsText
+        Me.pMethod = Method
+        pUserName = Username
+        pPassword = Password
+        pUrl = Url
+        ' The caller passes seconds and the HTTP layer receives milliseconds, e.g. 10 becomes
+        ' 10000. The field's initial value of 10 is always overwritten here.
+        pTimeOut = TimeOut * 1000
+        pUseFireWall = useFireWall
+        Me.pCertificateFile = CertificateFile
+        CallBackMethod = cb
+        pLORVATRO_H = aLORVATRO_H
+        Me.pStartDate = StartDate
+        pCreateNEw = CreateNew
+        Me.m_sender = sender
+        pData = data
+        pFileName = FileName
+        Me.pHttpText = HttpText
+    End Sub
+
+    Sub BeginProcessingPOST()
+        Dim RespXML As String = ""
+        Dim nChar As Integer = 0
+        Dim myWebProxy As WebProxy = Nothing
+        ' Makes this a background thread so a pending request does not keep the process alive
+        ' after the form closes.
+        System.Threading.Thread.CurrentThread.IsBackground = True
+        Dim HttpMethod As String
+        Dim errstring As Boolean
+
+        Dim HTTP1 As New HTTP
+        ' Same one-character prefix strip as on the form, e.g. ePUT gives "PUT".
+        HttpMethod = CType(pMethod, eMethod).ToString.Substring(1)
+
+        Dim dlgUser As String = LORVATRO.config.options.returnValue("savetxtproxyUser", LORVATRO.Var.SharedVariables.WorkingDirectory)
+        Dim _saveChboxUseFireWall As Boolean
+        Try
+            ' Proxy settings are read fresh on each request, so changes in the options apply to
+            ' the next send; a bad flag counts as False.
+            _saveChboxUseFireWall = Convert.ToBoolean(LORVATRO.config.options.returnValue("saveChboxUseFireWall", LORVATRO.Var.SharedVariables.WorkingDirectory))
+        Catch
+            _saveChboxUseFireWall = False
+        End Try
+
+        Dim dlgPass As String = LORVATRO.config.options.returnValue("savetxtproxyPass", LORVATRO.Var.SharedVariables.WorkingDirectory)
+
+        Dim dlgHost As String = LORVATRO.config.options.returnValue("savetxtfireHost", LORVATRO.Var.SharedVariables.WorkingDirectory)
+        Dim socketDialog As String = ""
+        Dim HttpStatusCode As Integer = 0
+
+        ' PUT uploads the file named by pFileName, while every other method sends pData as the
+        ' body.
+        If Not pMethod = eMethod.ePUT Then
+            RespXML = HTTP1.SendData(pUrl, pUserName, pPassword, pTimeOut, aLORVATRO_R, HttpMethod, pLORVATRO_H, pData, errstring, pCertificateFile, pIsText, _saveChboxUseFireWall, dlgHost, dlgUser, dlgPass, socketDialog, HttpStatusCode)
+            nChar = RespXML.Length
+        Else
+            RespXML = HTTP1.SendFile(pUrl, pUserName, pPassword, pTimeOut, aLORVATRO_R, HttpMethod, pLORVATRO_H, pFileName, errstring, pCertificateFile, _saveChboxUseFireWall, dlgHost, dlgUser, dlgPass)
+            nChar = RespXML.Length
+        End If
+        ' BeginInvoke runs the callback on m_sender's UI thread, so m_sender must already have a
+        ' window handle. The last argument is socketDialog here but pHttpText in the GET path.
+        m_sender.BeginInvoke(CallBackMethod, RespXML, nChar, pCharSet, aLORVATRO_R, Nothing, Thread.CurrentThread.Name, pStartDate, pCreateNEw, socketDialog)
+    End Sub
+
+    Sub BeginProcessingGET()
+        Dim RespXML As String = ""
+        Dim nChar As Integer = 0
+        System.Threading.Thread.CurrentThread.IsBackground = True
+        Dim Htt As EPOXMLProtocolModuleSSL.HTTPheaders
+        Dim HTTP1 As New HTTP
+        Dim HttpMethod As String
+        Dim errstring As Boolean
+
+        HttpMethod = CType(pMethod, eMethod).ToString.Substring(1)
+
+        Dim dlgUser As String = LORVATRO.config.options.returnValue("savetxtproxyUser", LORVATRO.Var.SharedVariables.WorkingDirectory)
+        Dim _saveChboxUseFireWall As Boolean
+        Try
+            _saveChboxUseFireWall = Convert.ToBoolean(LORVATRO.config.options.returnValue("saveChboxUseFireWall", LORVATRO.Var.SharedVariables.WorkingDirectory))
+        Catch
+            _saveChboxUseFireWall = False
+        End Try
+
+        Dim dlgPass As String = LORVATRO.config.options.returnValue("savetxtproxyPass", LORVATRO.Var.SharedVariables.WorkingDirectory)
+
+        Dim dlgHost As String = LORVATRO.config.options.returnValue("savetxtfireHost", LORVATRO.Var.SharedVariables.WorkingDirectory)
+
+        RespXML = HTTP1.GetData(pUrl, pUserName, pPassword, pTimeOut, aLORVATRO_R, HttpMethod, pLORVATRO_H, errstring, pCertificateFile, _saveChboxUseFireWall, dlgHost, dlgUser, dlgPass)
+        nChar = RespXML.Length
+        ' OPTIONS and HEAD return no body, so the response headers are appended as "Name : Value"
+        ' lines. nChar is taken before this step and counts only the body.
+        If pMethod = eMethod.eOPTIONS Or pMethod = eMethod.eHEAD Then
+            For c As Integer = 0 To aLORVATRO_R.Count - 1
+                Htt = New EPOXMLProtocolModuleSSL.HTTPheaders
+
+                Htt = aLORVATRO_R(c)
+                RespXML = RespXML & Htt.Name & " : " & Htt.Value & vbCrLf
+            Next
+
+        End If
+        m_sender.BeginInvoke(CallBackMethod, RespXML, nChar, pCharSet, aLORVATRO_R, Nothing, Thread.CurrentThread.Name, pStartDate, pCreateNEw, pHttpText)
+
+    End Sub
+
+    Sub BeginProcessingPOSTftp()
+        Dim RespXML As String = ""
+        Dim nChar As Integer = 0
+        Dim myWebProxy As WebProxy = Nothing
+        Dim ftpuploadRequest As Net.WebRequest = Nothing
+        System.Threading.Thread.CurrentThread.IsBackground = True
+
+        Dim HttpMethod As String
+        Dim errstring As Boolean
+        Dim HTTP1 As New HTTP
+
+        HttpMethod = CType(pMethod, eMethod).ToString.Substring(1)
+
+        Dim dlgUser As String = LORVATRO.config.options.returnValue("savetxtproxyUser", LORVATRO.Var.SharedVariables.WorkingDirectory)
+        Dim _saveChboxUseFireWall As Boolean
+        Try
+            _saveChboxUseFireWall = Convert.ToBoolean(LORVATRO.config.options.returnValue("saveChboxUseFireWall", LORVATRO.Var.SharedVariables.WorkingDirectory))
+        Catch
+            _saveChboxUseFireWall = False
+        End Try
+
+        Dim dlgPass As String = LORVATRO.config.options.returnValue("savetxtproxyPass", LORVATRO.Var.SharedVariables.WorkingDirectory)
+
+        Dim dlgHost As String = LORVATRO.config.options.returnValue("savetxtfireHost", LORVATRO.Var.SharedVariables.WorkingDirectory)
+
+        Dim socketDialog As String = ""
+        Dim HttpStatusCode As Integer = 0
+
+        RespXML = HTTP1.SendData(pUrl, pUserName, pPassword, pTimeOut, aLORVATRO_R, HttpMethod, pLORVATRO_H, pData, errstring, pCertificateFile, pIsText, _saveChboxUseFireWall, dlgHost, dlgUser, dlgPass, socketDialog, HttpStatusCode)
+        nChar = RespXML.Length
+        m_sender.BeginInvoke(CallBackMethod, RespXML, nChar, pCharSet, aLORVATRO_R, Nothing, Thread.CurrentThread.Name, pStartDate, pCreateNEw)
+    End Sub
+
+    Sub BeginProcessingGETftp()
+        Dim RespXML As String = ""
+        Dim nChar As Integer = 0
+        Dim errstring As Boolean
+        ' The Uri is built outside the Try, so an invalid pUrl throws here and no callback reaches
+        ' the form.
+        Dim ftpUri As New System.Uri(pUrl)
+        System.Threading.Thread.CurrentThread.IsBackground = True
+        Dim i As Integer
+        Try
+            Dim path As String = ftpUri.AbsolutePath
+
+            If (Not ftpUri.Segments(ftpUri.Segments.Length - 1).ToString.IndexOf(".") = -1) Then
+                path = ""
+                For i = 0 To ftpUri.Segments.Length - 2
+                    path = path + ftpUri.Segments(i)
+                Next i
+            Else
+                If (Not path.EndsWith("/")) Then
+                    path = path + "/"
+                End If
+
+            End If
+            ' The client is built from the host alone, so any port or user info in pUrl does not
+            ' reach it.
+            Dim TestFtp As New LORVATRO.XMLProtocolModule.FTPclient("ftp://" + ftpUri.Host, pUserName, pPassword)
+            Dim aItems As List(Of String) = TestFtp.ListDirectory(path)
+            RespXML = ""
+
+            For Each item As String In aItems
+                RespXML = RespXML + item
+                RespXML = RespXML + vbCrLf
+            Next
+            nChar = RespXML.Length
+            errstring = True
+        Catch
+            ' On failure the error text takes the place of the listing and nChar stays 0.
+            RespXML = Err.Description
+            errstring = False
+
+        End Try
+        m_sender.BeginInvoke(CallBackMethod, RespXML, nChar, pCharSet, aLORVATRO_R, Nothing, Thread.CurrentThread.Name, pStartDate, pCreateNEw)
+
+    End Sub
+
+End Class
