@@ -412,8 +412,8 @@ Partial Public Class frmMain
         Try
 
             Cursor = Cursors.WaitCursor
-            SharedVariables.OpenStatus = True
-            PictureBox1.Visible = SharedVariables.OpenStatus
+            Var.SharedVariables.OpenStatus = True
+            PictureBox1.Visible = Var.SharedVariables.OpenStatus
             ' DoEvents lets the status picture paint before the sends block the UI thread.
             Application.DoEvents()
 

@@ -168,7 +168,7 @@ Partial Public Class frmMain
 					Try
 						' SeparateXSD fills aXSD with one XSDschema per schema and returns the
 						' WSDL text that goes with them.
-						AllResult = TelreDor.XSDFromWSDL.SeparateXSD(wsdl, OperationName, OperationNamespace, aXSD)
+						AllResult = Global.TelreDor.XSDFromWSDL.SeparateXSD(wsdl, OperationName, OperationNamespace, aXSD)
 						For i As Integer = 0 To aXSD.Count - 1
 							h1 = New TelreDor.XSDschema
 							h1 = aXSD.Item(i)
@@ -218,7 +218,7 @@ Partial Public Class frmMain
 			url = txtURL.Caption
 
 		End If
-		Dim telreDor As New TelreDor.CreateWSDL
+		Dim wsdlCreate As New TelreDor.CreateWSDL
 		Dim uri As New Uri(url)
 		Dim tabSend As New TabPage
 		tabSend = tabControlSend.SelectedTab

@@ -68,7 +68,7 @@ Partial Public Class frmMain
     End Sub
  
     Private Sub ModifyH()
-        frm = New frmHeaders(aLORVATRO_H)
+        Dim frm As New frmHeaders(aLORVATRO_H)
         ' Only an OK result replaces the header list and saves the configuration.
         If frm.ShowDialog = DialogResult.OK Then
             aLORVATRO_H = frm.aLORVATRO

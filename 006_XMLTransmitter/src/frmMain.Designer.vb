@@ -1,6 +1,7 @@
 Partial Class frmMain
     Inherits LORVATRO.UI.frmUImain
 
+    Private components As System.ComponentModel.IContainer
     Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
     Friend WithEvents SplitContainer2 As System.Windows.Forms.SplitContainer
     Friend WithEvents SplitContainer3 As System.Windows.Forms.SplitContainer

@@ -133,7 +133,7 @@ Partial Public Class frmMain
                 If System.IO.File.Exists(WorkingDirectory & "config\config_last.zip") Then OpenConfiguration(WorkingDirectory & "config\config_last.zip")
             Else
                 If System.IO.File.Exists(ConfigFile) Then OpenConfiguration(ConfigFile)
-                If Not SendFile Is Nothing Then OpenFile(SendFile, False)
+                If Not LORVATRO.Var.SharedVariables.SendFile Is Nothing Then OpenFile(LORVATRO.Var.SharedVariables.SendFile, False)
             End If
         Catch
             AddInfoText(Err.Description, Now, Now, "Alert")
@@ -200,6 +200,7 @@ Partial Public Class frmMain
     Dim Interval As Double = 0
     Dim bResize As Boolean = False
     Dim bResizeHor As Boolean = False
+    Dim pResize As Point
     Dim useFireWall As Boolean = False
     Dim prBarValue As Int16 = 10
     Dim OpenNewCard As Boolean = True
@@ -223,17 +224,6 @@ Partial Public Class frmMain
     Dim pLicence As String = "N/A"
     Dim pProduct As String = "N/A"
     Dim bConn As Boolean = False
-
-    Enum eTransfer
-        NONE
-        CREATE_DIR
-        SEND_FILE
-    End Enum
-
-    Enum eBar
-        grow
-        down
-    End Enum
 
     ''' <summary>
     ''' Cartella dove salvare le richieste e le risposte xml ricevute
