@@ -50,6 +50,8 @@ namespace LORVATRO.Var
         }
     }
 
+    // A module to VB, so that FindFileTypeIsText is reachable unqualified where LORVATRO.Var is imported.
+    [Microsoft.VisualBasic.CompilerServices.StandardModule]
     public static class Utils
     {
         // A file is text when its first 8 KB hold no NUL byte.
