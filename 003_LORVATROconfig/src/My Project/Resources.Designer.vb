@@ -1,0 +1,28 @@
+Option Strict Off
+Option Explicit On
+
+Namespace My.Resources
+
+    ''' <summary>
+    ''' The images of My Project\Resources.resx.
+    ''' </summary>
+    Friend Module Resources
+
+        Private resourceMan As Global.System.Resources.ResourceManager
+
+        Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+            Get
+                If resourceMan Is Nothing Then resourceMan = New Global.System.Resources.ResourceManager("LORVATRO.config.Resources", GetType(Resources).Assembly)
+                Return resourceMan
+            End Get
+        End Property
+
+        Friend ReadOnly Property logoLORVATROConsulting1() As Global.System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("logoLORVATROConsulting1"), Global.System.Drawing.Bitmap)
+            End Get
+        End Property
+
+    End Module
+
+End Namespace
