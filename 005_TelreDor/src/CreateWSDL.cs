@@ -146,6 +146,52 @@ namespace TelreDor
 		}
 
 		/// <summary>
+		/// Takes the SOAP message held by an EXC interface file's EPOFMIF_REQUEST or EPOFMIF_RESPONSE
+		/// element, wraps the body content in the operation element and blanks the sample values.
+		/// The declaration carries the file's encoding. Parse errors are thrown to the caller.
+		/// </summary>
+		public string FindSubQueryEPOFMNew(string EPOXML,ref bool Success,string OperationName,string OperationNamespace,string Encoding)
+		{
+			XmlDocument doc = new XmlDocument();
+			doc.XmlResolver = null;
+			doc.LoadXml(EPOXML);
+			// The body is the envelope's first child; the content set here is parsed in its scope.
+			XmlNode body = doc.DocumentElement.FirstChild;
+			body.InnerXml = "<" + OperationName + " xmlns=\"" + OperationNamespace + "\">" + body.InnerXml + "</" + OperationName + ">";
+			ClearValues(doc);
+			Success = true;
+			return "<?xml version=\"1.0\"" + (Encoding == "" ? "" : " encoding=\"" + Encoding + "\"") + "?>" + doc.DocumentElement.OuterXml;
+		}
+
+		/// <summary>
+		/// Returns the first element, in document order, with the local name ElementName, or null.
+		/// </summary>
+		public XmlNode FindElement(string EPOXML,string ElementName)
+		{
+			XmlDocument doc = new XmlDocument();
+			doc.XmlResolver = null;
+			doc.LoadXml(EPOXML);
+			foreach(XmlNode node in doc.GetElementsByTagName("*"))
+			{
+				if(node.LocalName == ElementName)
+					return node;
+			}
+			return null;
+		}
+
+		/// <summary>
+		/// Returns the encoding named in the XML declaration, or "" when there is none.
+		/// </summary>
+		public string FindEncoding(string EPOXML)
+		{
+			XmlDocument doc = new XmlDocument();
+			doc.XmlResolver = null;
+			doc.LoadXml(EPOXML);
+			XmlDeclaration declaration = doc.FirstChild as XmlDeclaration;
+			return declaration == null ? "" : declaration.Encoding;
+		}
+
+		/// <summary>
 		/// Returns the value of the first attribute on the element at the third level, whatever its
 		/// name. With no attributes the result is "" and Success is still true.
 		/// </summary>
