@@ -1,0 +1,110 @@
+Imports System.IO
+Imports System.Linq
+Imports System.Windows.Forms
+Imports LORVATRO.config
+Imports LORVATRO.Secure
+Imports LORVATRO.Var
+Imports Xunit
+
+' Settings (options.xml), configuration zips, stored passwords and the licence-code dialog (parts 003, 004).
+Public Class SettingsTests
+
+    Private Shared Function NewFolder() As String
+        Dim d = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName()) & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(d)
+        Return d
+    End Function
+
+    ' Runs a form's handler the way its button does; any message box it opens is answered by closing it.
+    Private Shared Sub Click(ByVal f As Form, ByVal handler As String)
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(o) o IsNot f).ToList().ForEach(Sub(o) o.Close())
+        t.Start()
+        Try
+            f.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f, EventArgs.Empty})
+        Finally
+            t.Stop()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SavedValueReadsBackThroughEveryPathForm()
+        Dim wd = NewFolder()
+        Assert.Equal("", returnValue("savetxtLogin", wd))
+        saveValue("savetxtLogin", "user1", wd)
+        saveValue("savetxtPort", "8081", wd & "\config\options.xml")
+        saveValue("savetxtLogin", "user2", wd & "config\options.xml")
+        For Each p In {wd, wd & "config\options.xml", wd & "\config\options.xml"}
+            Assert.Equal("user2", returnValue("savetxtLogin", p))
+            Assert.Equal("8081", returnValue("SAVETXTPORT", p))
+        Next
+        Assert.Equal("", returnValue("missing", wd))
+    End Sub
+
+    <Fact>
+    Public Sub OptionsDialogSaveWritesWhatReturnValueReads()
+        Dim wd = NewFolder()
+        SharedVariables.WorkingDirectory = wd
+        saveValue("savetxtlastURL", "http://127.0.0.1:1/", wd)
+        Using f As New frmOptionXMLTransmitter(True)
+            f.Show()
+            Application.DoEvents()
+            CObj(f.Controls.Find("savetxtPort", True)(0)).Value = "8082"
+            CObj(f.Controls.Find("savetxtproxyPass", True)(0)).Value = "proxy pw"
+            Click(f, "btnSave_Click")
+        End Using
+        Assert.Equal("8082", returnValue("savetxtPort", wd))
+        Assert.Equal("proxy pw", myCode.makeCode(returnValue("savetxtproxyPass", wd), myCode.enm.Decrypt))
+        Assert.Equal("10", returnValue("savenumTimeOut", wd))
+        Assert.Equal("http://127.0.0.1:1/", returnValue("savetxtlastURL", wd))
+    End Sub
+
+    <Fact>
+    Public Sub ZipLoadedIntoAnotherFolderHoldsTheRequest()
+        Dim wd = NewFolder()
+        File.WriteAllText(wd & "request.xml", "<order>1</order>")
+        Dim zip = wd & "orders.zip"
+        ' As Save does: the configuration is first written under the .zip name, then copied.
+        File.WriteAllText(zip, "<Store><Configuration><Login>u</Login><tab_1>" & wd & "request.xml</tab_1><tab_1UseXSL>False</tab_1UseXSL></Configuration></Store>")
+        File.Copy(zip, wd & "config_orders.config")
+        Dim c As New LORVATRO.Storage.Configuration
+        c.StoreConfigurationIntoZipFile(zip, wd & "config_orders.config")
+        File.Delete(wd & "request.xml")
+
+        Dim target = NewFolder() & "orders"
+        Directory.CreateDirectory(target)
+        Dim config As String = zip
+        c.LoadConfiguration(zip, New ArrayList, target, config)
+        Dim ds As New DataSet
+        ds.ReadXml(New StringReader(File.ReadAllText(config)))
+        Dim row = ds.Tables("Configuration").Rows(0)
+        Assert.StartsWith(target, row("tab_1").ToString)
+        Assert.Equal("<order>1</order>", File.ReadAllText(row("tab_1").ToString))
+        Assert.Equal("False", row("tab_1UseXSL").ToString)
+    End Sub
+
+    <Fact>
+    Public Sub MakeCodeRoundTrips()
+        For Each pair In {(myCode.enm.Encode, myCode.enm.enmDefaultCodeEncoding), (myCode.enm.SHA1, myCode.enm.Decrypt), (myCode.enm.SHA1, myCode.enm.Decode), (myCode.enm.Encrypt, myCode.enm.Decrypt)}
+            Dim coded = myCode.makeCode("pässwörd 1", pair.Item1)
+            Assert.NotEqual("pässwörd 1", coded)
+            Assert.Equal("pässwörd 1", myCode.makeCode(coded, pair.Item2))
+            Assert.Equal("", myCode.makeCode("", pair.Item1))
+        Next
+        Assert.Equal("plain", myCode.makeCode("plain", myCode.enm.Decrypt))
+    End Sub
+
+    <Fact>
+    Public Sub LicenceCodeOkWritesTheEditorText()
+        Dim target = NewFolder() & "licence.txt"
+        Using f As New frmLicenceCode(target)
+            f.Show()
+            Application.DoEvents()
+            CObj(f.Controls.Find("richResult", True)(0)).rtx.Text = "CODE-123"
+            Click(f, "btnClose_myClick")
+            Assert.Equal(DialogResult.OK, f.DialogResult)
+        End Using
+        Assert.Equal("CODE-123", File.ReadAllText(target).Trim())
+    End Sub
+
+End Class
