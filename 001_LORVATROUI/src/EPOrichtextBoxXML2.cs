@@ -231,11 +231,11 @@ namespace LORVATRO.UI
             rtx.SelectionColor = rtx.ForeColor;
             foreach (Match m in Regex.Matches(rtx.Text, "<[^<>]*>"))
             {
-                Paint(m.Index, m.Length, Color.Blue);
+                Tint(m.Index, m.Length, Color.Blue);
                 foreach (Match a in Regex.Matches(m.Value, "\\s([\\w:.-]+)\\s*=\\s*(\"[^\"]*\"|'[^']*')"))
                 {
-                    Paint(m.Index + a.Groups[1].Index, a.Groups[1].Length, Color.Red);
-                    Paint(m.Index + a.Groups[2].Index, a.Groups[2].Length, Color.DarkGreen);
+                    Tint(m.Index + a.Groups[1].Index, a.Groups[1].Length, Color.Red);
+                    Tint(m.Index + a.Groups[2].Index, a.Groups[2].Length, Color.DarkGreen);
                 }
             }
             rtx.Select(start, 0);
@@ -273,7 +273,7 @@ namespace LORVATRO.UI
                 foreach (XmlSchemaParticle item in ((XmlSchemaGroupBase)particle).Items) WriteParticle(w, item, depth);
         }
 
-        private void Paint(int start, int length, Color color)
+        private void Tint(int start, int length, Color color)
         {
             rtx.Select(start, length);
             rtx.SelectionColor = color;
