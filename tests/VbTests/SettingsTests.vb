@@ -100,7 +100,10 @@ Public Class SettingsTests
         Using f As New frmLicenceCode(target)
             f.Show()
             Application.DoEvents()
-            CObj(f.Controls.Find("richResult", True)(0)).rtx.Text = "CODE-123"
+            Dim rich As Object = f.Controls.Find("richResult", True)(0)
+            ' TextChangedLORVATRO is Shared: a main form another test disposed may still listen.
+            rich.RaiseEventTextChanged = False
+            rich.rtx.Text = "CODE-123"
             Click(f, "btnClose_myClick")
             Assert.Equal(DialogResult.OK, f.DialogResult)
         End Using
