@@ -9,24 +9,6 @@ Imports Xunit
 ' Settings (options.xml), configuration zips, stored passwords and the licence-code dialog (parts 003, 004).
 Public Class SettingsTests
 
-    Private Shared Function NewFolder() As String
-        Dim d = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName()) & Path.DirectorySeparatorChar
-        Directory.CreateDirectory(d)
-        Return d
-    End Function
-
-    ' Runs a form's handler the way its button does; any message box it opens is answered by closing it.
-    Private Shared Sub Click(ByVal f As Form, ByVal handler As String)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(o) o IsNot f).ToList().ForEach(Sub(o) o.Close())
-        t.Start()
-        Try
-            f.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f, EventArgs.Empty})
-        Finally
-            t.Stop()
-        End Try
-    End Sub
-
     <Fact>
     Public Sub SavedValueReadsBackThroughEveryPathForm()
         Dim wd = NewFolder()
@@ -51,7 +33,7 @@ Public Class SettingsTests
             Application.DoEvents()
             CObj(f.Controls.Find("savetxtPort", True)(0)).Value = "8082"
             CObj(f.Controls.Find("savetxtproxyPass", True)(0)).Value = "proxy pw"
-            Click(f, "btnSave_Click")
+            Run(f, "btnSave_Click")
         End Using
         Assert.Equal("8082", returnValue("savetxtPort", wd))
         Assert.Equal("proxy pw", myCode.makeCode(returnValue("savetxtproxyPass", wd), myCode.enm.Decrypt))
@@ -104,7 +86,7 @@ Public Class SettingsTests
             ' TextChangedLORVATRO is Shared: a main form another test disposed may still listen.
             rich.RaiseEventTextChanged = False
             rich.rtx.Text = "CODE-123"
-            Click(f, "btnClose_myClick")
+            Run(f, "btnClose_myClick")
             Assert.Equal(DialogResult.OK, f.DialogResult)
         End Using
         Assert.Equal("CODE-123", File.ReadAllText(target).Trim())

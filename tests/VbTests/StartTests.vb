@@ -7,20 +7,6 @@ Imports Xunit
 ' Job D1 (start on the saved settings) and D3 (start with a configuration file).
 Public Class StartTests
 
-    Private Shared Function NewWorkingDirectory() As String
-        Dim wd = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName()) & Path.DirectorySeparatorChar
-        Directory.CreateDirectory(wd)
-        SharedVariables.WorkingDirectory = wd
-        Return wd
-    End Function
-
-    Private Shared Function Start() As XMLTransmitter.frmMain
-        Dim f As New XMLTransmitter.frmMain
-        f.Show()
-        For i = 1 To 20 : Application.DoEvents() : Next
-        Return f
-    End Function
-
     <Fact>
     Public Sub StartShowsSavedSettings()
         Dim wd = NewWorkingDirectory()
