@@ -330,7 +330,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub tabControlReceived_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tabControlReceived.DragDrop
+    Private Sub tabControlReceived_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tabControlReceived.DragEnter
         If (e.Data.GetDataPresent(DataFormats.FileDrop)) Then
             e.Effect = DragDropEffects.Copy
         Else
@@ -339,7 +339,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub tabControlReceived_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tabControlReceived.DragEnter
+    Private Sub tabControlReceived_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tabControlReceived.DragDrop
         Try
             Dim filelist As Array
             filelist = e.Data.GetData(DataFormats.FileDrop)
@@ -355,8 +355,7 @@ Partial Public Class frmMain
                         'Open config file
                         OpenConfiguration(ReadFileName)
                     Else
-                        ' Files are read and opened as response pages while the drag enters,
-                        ' before any drop.
+                        ' Files are read and opened as response pages when they are dropped.
                         sr = New IO.StreamReader(ReadFileName)
                         Data = sr.ReadToEnd
                         sr.Close()
