@@ -438,7 +438,7 @@ Partial Public Class frmMain
         CreateWSDLfromEXCNew(True, False)
     End Sub
 
-    Private Sub CreateTMIWSDLresponseTabToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateTMIWSDLresponseTabToolStripMenuItem.Click
+    Private Sub CreateTMIWSDLresponseTabToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateTMIWSDLresponseTabToolStripMenuItem.Click, CreateTMIWSDLGETToolStripMenuItem.Click
         Dim RespXML As String = ""
         Dim nChar As Integer = 0
         ' This handler runs the request synchronously on the calling thread, so the form waits
@@ -451,6 +451,7 @@ Partial Public Class frmMain
         ' Strips the one-character prefix from the enum name, e.g. ePOST gives "POST"; every
         ' eMethod member has to keep exactly one leading character.
         HttpMethod = CType(pMethod, eMethod).ToString.Substring(1)
+        If pMethod = eMethod.ePOST Then HttpMethod = "GET"
 
         Dim dlgUser As String = LORVATRO.config.options.returnValue("savetxtproxyUser", LORVATRO.Var.SharedVariables.WorkingDirectory)
         Dim _saveChboxUseFireWall As Boolean
