@@ -33,6 +33,12 @@ namespace LORVATRO.UI
             set { this.box.Text = value; }
         }
 
+        public override string Text
+        {
+            get { return this.box.Text; }
+            set { this.box.Text = value; }
+        }
+
         public string Caption
         {
             get { return this.box.Text; }

@@ -105,9 +105,8 @@ Partial Public Class frmOptionXMLTransmitter
 
         For Each TabPage In Me.LorvatroTabControl1.TabPages
 
-            ' Only direct children of each tab page are visited. Controls nested inside a
-            ' container on the page are not reached.
-            For Each obj In TabPage.Controls
+            ' The tab page's controls are visited, and those inside a group box on the page.
+            For Each obj In TabPage.Controls.Cast(Of Control).SelectMany(Function(c) If(TypeOf c Is GroupBox, c.Controls.Cast(Of Control), {c}))
                 If CType(obj, Control).Name.StartsWith("save") Then
                     If TypeOf obj Is EPOtextbox Then
                         Try
@@ -221,7 +220,7 @@ Partial Public Class frmOptionXMLTransmitter
 
     ''' <summary>
     ''' Unlike LoadOptions, this has no "save" prefix filter. Every textbox, checkbox, find control
-    ''' and list box directly on a tab page is written under its own Name.
+    ''' and list box on a tab page, or in a group box on it, is written under its own Name.
     ''' </summary>
     Private Sub SaveConfig()
         Dim obj As Object
@@ -253,7 +252,7 @@ Partial Public Class frmOptionXMLTransmitter
         Next
 
         For Each TabPage In Me.LorvatroTabControl1.TabPages
-            For Each obj In TabPage.Controls
+            For Each obj In TabPage.Controls.Cast(Of Control).SelectMany(Function(c) If(TypeOf c Is GroupBox, c.Controls.Cast(Of Control), {c}))
                 value = Nothing
                 If TypeOf obj Is EPOtextbox Then
                     If UCase(obj.tag) = UCase("Decrypt") Then
