@@ -318,7 +318,7 @@ Partial Public Class frmMain
             ' The option value is used as a Boolean. True starts the configured editor, and False
             ' uses the file's associated program.
             If LORVATRO.config.options.returnValue("saveChboxUseRegister", LocalSetting) Then
-                Process.Start(XMLEditor, FileName)
+                Process.Start(XMLEditor, """" & FileName & """")
             Else
                 Process.Start(FileName)
             End If
