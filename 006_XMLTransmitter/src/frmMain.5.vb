@@ -92,7 +92,8 @@ Partial Public Class frmMain : Inherits LORVATRO.UI.frmUImain
             End Try
 
             ' This runs in Finally, so the application exits even when saving the settings or the
-            ' configuration failed.
+            ' configuration failed. Exit raises Closing again, so this handler is removed first.
+            RemoveHandler Me.Closing, AddressOf frmMain_Closing
             System.Windows.Forms.Application.Exit()
         End Try
     End Sub

@@ -99,7 +99,7 @@ Partial Public Class frmMain
             'Need to dispose of all tabs because we are about to reload them
             'In their former glory.
             'How: basically iterate through the tabs and dispose of them all. easy.
-            For Each oldTab As System.Windows.Forms.TabPage In tabControlSend.TabPages
+            For Each oldTab As System.Windows.Forms.TabPage In New ArrayList(tabControlSend.TabPages)
                 Try
                     ' tab__0 is the permanent first send tab. It is never disposed, only given a
                     ' new Tag further down; every other send tab is rebuilt from the file.

@@ -110,7 +110,9 @@ Partial Public Class frmMain
     Friend Shared Function GetTable(ByVal f As String) As DataSet
         If Not f Is Nothing Then
             Dim ds As New DataSet()
-            ds.ReadXml(f)
+            ' Read from the file's bytes: ReadXml(path) goes through a URI, which under Mono turns a
+            ' backslash in the file name into a folder.
+            ds.ReadXml(New IO.MemoryStream(IO.File.ReadAllBytes(f)))
 
             Return ds
 
