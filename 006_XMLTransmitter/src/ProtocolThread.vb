@@ -80,7 +80,7 @@ Public Class ProtocolThread
             _saveChboxUseFireWall = False
         End Try
 
-        Dim dlgPass As String = LORVATRO.config.options.returnValue("savetxtproxyPass", LORVATRO.Var.SharedVariables.WorkingDirectory)
+        Dim dlgPass As String = LORVATRO.Secure.myCode.makeCode(LORVATRO.config.options.returnValue("savetxtproxyPass", LORVATRO.Var.SharedVariables.WorkingDirectory), LORVATRO.Secure.myCode.enm.Decrypt)
 
         Dim dlgHost As String = LORVATRO.config.options.returnValue("savetxtfireHost", LORVATRO.Var.SharedVariables.WorkingDirectory)
         Dim socketDialog As String = ""
@@ -119,7 +119,7 @@ Public Class ProtocolThread
             _saveChboxUseFireWall = False
         End Try
 
-        Dim dlgPass As String = LORVATRO.config.options.returnValue("savetxtproxyPass", LORVATRO.Var.SharedVariables.WorkingDirectory)
+        Dim dlgPass As String = LORVATRO.Secure.myCode.makeCode(LORVATRO.config.options.returnValue("savetxtproxyPass", LORVATRO.Var.SharedVariables.WorkingDirectory), LORVATRO.Secure.myCode.enm.Decrypt)
 
         Dim dlgHost As String = LORVATRO.config.options.returnValue("savetxtfireHost", LORVATRO.Var.SharedVariables.WorkingDirectory)
 

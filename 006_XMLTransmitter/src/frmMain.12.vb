@@ -462,7 +462,7 @@ Partial Public Class frmMain
             _saveChboxUseFireWall = False
         End Try
 
-        Dim dlgPass As String = LORVATRO.config.options.returnValue("savetxtproxyPass", LORVATRO.Var.SharedVariables.WorkingDirectory)
+        Dim dlgPass As String = LORVATRO.Secure.myCode.makeCode(LORVATRO.config.options.returnValue("savetxtproxyPass", LORVATRO.Var.SharedVariables.WorkingDirectory), LORVATRO.Secure.myCode.enm.Decrypt)
 
         Dim dlgHost As String = LORVATRO.config.options.returnValue("savetxtfireHost", LORVATRO.Var.SharedVariables.WorkingDirectory)
         Dim Cert As String = Nothing
