@@ -393,7 +393,7 @@ Partial Public Class frmMain
 				useFirewall = False
 			End Try
 
-			firewallUserPass = LORVATRO.config.options.returnValue("savetxtproxyPass", Var.SharedVariables.WorkingDirectory)
+			firewallUserPass = LORVATRO.Secure.myCode.makeCode(LORVATRO.config.options.returnValue("savetxtproxyPass", Var.SharedVariables.WorkingDirectory), LORVATRO.Secure.myCode.enm.Decrypt)
 
 			Dim fireHostname As String
 			fireHostname = LORVATRO.config.options.returnValue("savetxtfireHost", Var.SharedVariables.WorkingDirectory)
