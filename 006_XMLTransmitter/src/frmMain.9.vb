@@ -551,14 +551,14 @@ Partial Public Class frmMain
     End Sub
     Private Sub comMethod_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles comMethod.SelectedIndexChanged
 
-        ' Index 0 restores the default Get and Post captions and returns before the METHOD header
-        ' is touched.
+        ' The combo order must match the eMethod values, because the index is cast directly.
+        ' Index 0 (ePOST) restores the default Get and Post captions and returns before the METHOD
+        ' header is touched.
+        pMethod = CType(comMethod.SelectedIndex, eMethod)
         If comMethod.SelectedIndex = 0 Then
             ResetMethods()
             Exit Sub
         End If
-        ' The combo order must match the eMethod values, because the index is cast directly.
-        pMethod = CType(comMethod.SelectedIndex, eMethod)
 
         ' Methods other than POST and PUT are sent through the Get button, so Post and Post all
         ' are disabled. Creating a WSDL stays enabled only for GET and POST.
