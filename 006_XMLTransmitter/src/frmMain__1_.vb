@@ -783,7 +783,7 @@ Partial Public Class frmMain
             If ExternalProgram.Length = 0 Then
                 MessageBox.Show("Please select external program to open.", LORVATRO.UI.msgboxLORVATRO.dlg.CRITICAL)
             Else
-                Process.Start(ExternalProgram, fileName)
+                Process.Start(ExternalProgram, """" & fileName & """")
             End If
 
         Catch
