@@ -66,6 +66,7 @@ Public Class SendTests
         NewWorkingDirectory()
         Using s As New Service(AddressOf Answer), f = Start()
             f.txtURL.Text = s.Url & "orders"
+            f.comMethod.SelectedIndex = 6
             f.comMethod.SelectedIndex = index
             Dim tabs = f.tabControlReceived.TabCount
             Run(f, "btnGEt_Click")
@@ -106,6 +107,28 @@ Public Class SendTests
             Assert.True(Pump(Function() f.tabControlReceived.TabCount > tabs))
             Assert.Contains("SOAPAction: urn:order", s.Requests(0))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub ResponseOpensInTheChosenProgram()
+        Dim wd = NewWorkingDirectory()
+        ' The chosen program (an options entry, G3) moves the response file it is given into the working folder.
+        File.WriteAllText(wd & "open.sh", "#!/bin/sh" & vbLf & "mv ""$1"" " & wd & "opened.txt" & vbLf)
+        Process.Start("chmod", "+x " & wd & "open.sh").WaitForExit()
+        LORVATRO.config.options.saveValue("ListBoxexternalPrograms0", wd & "open.sh", wd)
+        SharedVariables.Shareware = False
+        Try
+            Using s As New Service(AddressOf Answer), f = Start()
+                Assert.True(f.ComboBoxOpenResponseIn.Enabled)
+                f.ComboBoxOpenResponseIn.SelectedItem = wd & "open.sh"
+                f.txtURL.Text = s.Url
+                Run(f, "btnGEt_Click")
+                Assert.True(Pump(Function() File.Exists(wd & "opened.txt")))
+                Assert.Equal("<answer>GET</answer>", File.ReadAllText(wd & "opened.txt"))
+            End Using
+        Finally
+            SharedVariables.Shareware = True
+        End Try
     End Sub
 
     <Fact>
