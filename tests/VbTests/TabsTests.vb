@@ -1,0 +1,125 @@
+Imports System.IO
+Imports System.Linq
+Imports System.Windows.Forms
+Imports LORVATRO.Var
+Imports Xunit
+
+' Jobs B1, B3, B5, B8, B10 (request tabs), C1 and C2 (configurations), D5 and D2 (exit, next start).
+Public Class TabsTests
+
+    ' The file dialog gets the file and its Open or Save button is clicked; a message box is closed.
+    Private Shared Function Choose(ByVal file As String) As Action(Of Form)
+        Return Sub(d)
+                   If d.GetType().Name.Contains("MessageBox") Then d.DialogResult = DialogResult.OK : Return
+                   d.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                   d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
+               End Sub
+    End Function
+
+    Private Shared Function Tabs(ByVal c As TabControl) As String()
+        Return c.TabPages.Cast(Of TabPage)().Skip(1).Select(Function(t) t.Text.Trim().TrimEnd("*"c)).ToArray()
+    End Function
+
+    Private Shared Function Editor(ByVal t As TabPage) As RichTextBox
+        Return t.Controls.OfType(Of LORVATRO.UI.EPOrichtextBoxXML2)().First().rtx
+    End Function
+
+    <Fact>
+    Public Sub AddXmlFileOpensItInANewTab()
+        Dim wd = NewWorkingDirectory()
+        File.WriteAllText(wd & "order.xml", "<order/>")
+        Using f = Start()
+            Run(f, "AddXMLFileToolStripMenuItem_Click", Choose(wd & "order.xml"))
+            Assert.Equal({"order"}, Tabs(f.tabControlSend))
+            Assert.Equal("<order/>", Editor(f.tabControlSend.SelectedTab).Text)
+            ' The same file again: the program says it is open and adds no tab.
+            Run(f, "AddXMLFileToolStripMenuItem_Click", Choose(wd & "order.xml"))
+            Assert.Equal(2, f.tabControlSend.TabCount)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BlankTabIsWrittenWhenSaved()
+        NewWorkingDirectory()
+        Using f = Start()
+            Run(f, "btnBlankLeft_myClick")
+            Dim file = CType(f.tabControlSend.SelectedTab.Tag, XMLTransmitter.TagControlClass).FileName
+            Assert.Equal("", System.IO.File.ReadAllText(file))
+            Editor(f.tabControlSend.SelectedTab).Text = "<new/>"
+            Assert.True(f.btnSaveSend.Enabled)
+            Run(f, "btnSaveSend_Click")
+            Assert.Equal("<new/>", System.IO.File.ReadAllText(file))
+            Assert.False(f.tabControlSend.SelectedTab.Text.EndsWith("*"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClosingTabsBringsBackThePreviousTabsSettings()
+        Dim wd = NewWorkingDirectory()
+        File.WriteAllText(wd & "order.xml", "<order/>")
+        File.WriteAllText(wd & "invoice.xml", "<invoice/>")
+        File.WriteAllText(wd & "config_orders.xml", "<Store><Configuration><Login>u</Login><Password></Password>" &
+            "<URL>http://127.0.0.1:1/orders</URL><Timeout>5</Timeout><Port>1</Port><Mode>0</Mode>" &
+            "<tab_1>*AppDIR*order.xml</tab_1><tab_2>*AppDIR*invoice.xml</tab_2></Configuration></Store>")
+        Using f = Start()
+            Run(f, "btnBlankLeft_myClick")
+            Run(f, "btnBlankLeft_myClick")
+            Run(f, "OpenConfigurationToolStripMenuItem_Click", Choose(wd & "config_orders.xml"))
+            Assert.Equal({"order", "invoice"}, Tabs(f.tabControlSend))
+            f.txtURL.Text = "http://127.0.0.1:1/other"
+            f.tabControlSend.SelectedIndex = 2
+            Run(f, "btnDeleteSend_myClick")
+            Assert.Equal({"order"}, Tabs(f.tabControlSend))
+            Assert.Equal("http://127.0.0.1:1/orders", f.txtURL.Text)
+            Assert.True(File.Exists(wd & "invoice.xml"))
+            Run(f, "ClientSideToolStripMenuItem_Click")
+            Assert.Equal(1, f.tabControlSend.TabCount)
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData(".xml")>
+    <InlineData(".zip")>
+    Public Sub SavedConfigurationOpensInANewStart(ByVal ext As String)
+        Dim wd = NewWorkingDirectory()
+        Dim config = wd & "session" & Guid.NewGuid().ToString("N") & ext
+        File.WriteAllText(wd & "order.xml", "<order/>")
+        Using f = Start()
+            Run(f, "AddXMLFileToolStripMenuItem_Click", Choose(wd & "order.xml"))
+            Run(f, "EpObutton2_myClick")
+            Editor(f.tabControlReceived.SelectedTab).Text = "<answer/>"
+            f.txtURL.Text = "http://127.0.0.1:1/saved"
+            f.txtUsername.Text = "saver"
+            CType(f.rtxtSendHttpHeader.DataSource, ArrayList).Add(New EPOXMLProtocolModuleSSL.HTTPheaders With {.Name = "SOAPAction", .Value = "urn:save"})
+            Run(f, "btnSaveConfig_Click", Choose(config))
+        End Using
+        NewWorkingDirectory()
+        Using f = Start()
+            Run(f, "OpenConfigurationToolStripMenuItem_Click", Choose(config))
+            Assert.Equal("http://127.0.0.1:1/saved", f.txtURL.Text)
+            Assert.Equal("saver", f.txtUsername.Text)
+            Assert.Contains(CType(f.rtxtSendHttpHeader.DataSource, ArrayList).Cast(Of EPOXMLProtocolModuleSSL.HTTPheaders)(), Function(h) h.Name = "SOAPAction" AndAlso h.Value = "urn:save")
+            Assert.Equal({"order"}, Tabs(f.tabControlSend))
+            Assert.Equal("<order/>", Editor(f.tabControlSend.TabPages(1)).Text)
+            Assert.Equal("<answer/>", Editor(f.tabControlReceived.TabPages(1)).Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExitSavesTheSessionForTheNextStart()
+        Dim wd = NewWorkingDirectory()
+        SharedVariables.ConfigFile = Nothing
+        File.WriteAllText(wd & "order.xml", "<order/>")
+        Using f = Start()
+            Run(f, "AddXMLFileToolStripMenuItem_Click", Choose(wd & "order.xml"))
+            f.txtURL.Text = "http://127.0.0.1:1/last"
+            f.Close()
+        End Using
+        Using f = Start()
+            Assert.Equal("http://127.0.0.1:1/last", f.txtURL.Text)
+            Assert.Equal({"order"}, Tabs(f.tabControlSend))
+            Assert.Equal("<order/>", Editor(f.tabControlSend.TabPages(1)).Text)
+        End Using
+    End Sub
+
+End Class
