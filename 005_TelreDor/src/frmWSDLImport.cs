@@ -59,8 +59,10 @@ namespace TelreDor
 			try
 			{
 				pWSDL.XmlResolver = null;
+				// A stream, not a URI: the file name is used as it is, with no backslash read as a separator.
 				if(IsFile)
-					pWSDL.Load(FileName.Replace("\\\\", "\\").Replace("/\\", "/"));
+					using(System.IO.Stream stream = System.IO.File.OpenRead(FileName.Replace("\\\\", "\\").Replace("/\\", "/")))
+						pWSDL.Load(stream);
 				else
 					pWSDL.LoadXml(FileName);
 				foreach(XmlElement operation in pWSDL.GetElementsByTagName("operation", WSDL))

@@ -227,16 +227,16 @@ Partial Public Class frmMain
 
 		Try
 			Try
-				' This relies on the fixed nesting of the send tab: the request text is child 2
-				' five levels down. Any exception here, including a different layout, is reported
-				' as a missing request pattern.
-				reqXML = tabSend.Controls(0).Controls(0).Controls(0).Controls(0).Controls(0).Controls(2).Text
+				' The request text is the rtx of the tab's editor (the panels' order inside its split
+				' containers differs between runtimes). Any exception here, including a tab without
+				' an editor, is reported as a missing request pattern.
+				reqXML = CType(tabSend.Controls(0), LORVATRO.UI.EPOrichtextBoxXML2).rtx.Text
 			Catch exp As Exception
 				LORVATRO.UI.MessageBox.Show("No request pattern.", LORVATRO.UI.msgboxLORVATRO.dlg.Informations)
 				Return
 			End Try
 			Try
-				respXML = tabControlReceived.SelectedTab.Controls(0).Controls(0).Controls(0).Controls(0).Controls(0).Controls(2).Text
+				respXML = CType(tabControlReceived.SelectedTab.Controls(0), LORVATRO.UI.EPOrichtextBoxXML2).rtx.Text
 			Catch exp As Exception
 				LORVATRO.UI.MessageBox.Show("No response pattern.", LORVATRO.UI.msgboxLORVATRO.dlg.Error)
 				Return
