@@ -99,6 +99,7 @@ Friend Module Driver
         End Sub
 
         Public Sub Dispose() Implements IDisposable.Dispose
+            listener.Stop()
             listener.Close()
         End Sub
     End Class
