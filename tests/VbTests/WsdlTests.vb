@@ -55,9 +55,9 @@ Public Class WsdlTests
     Public Sub CreateWsdlFromRequestAndResponse()
         Dim wd = NewWorkingDirectory()
         SharedVariables.Shareware = False
-        Using s As New Service(Function(c, b) "<?xml version=""1.0""?><soap:Envelope xmlns:soap=""http://schemas.xmlsoap.org/soap/envelope/""><soap:Body><GetOrderResponse><Status>OPEN</Status></GetOrderResponse></soap:Body></soap:Envelope>"),
+        Using s As New Service(Function(c, b) "<?xml version=""1.0""?><soap:Envelope xmlns:soap=""http://schemas.xmlsoap.org/soap/envelope/""><soap:Body><GetOrderResponse><Status>string</Status></GetOrderResponse></soap:Body></soap:Envelope>"),
               f = Start()
-            File.WriteAllText(wd & "order.xml", "<?xml version=""1.0""?><soap:Envelope xmlns:soap=""http://schemas.xmlsoap.org/soap/envelope/""><soap:Body><GetOrder><OrderId>1</OrderId></GetOrder></soap:Body></soap:Envelope>")
+            File.WriteAllText(wd & "order.xml", "<?xml version=""1.0""?><soap:Envelope xmlns:soap=""http://schemas.xmlsoap.org/soap/envelope/""><soap:Body><GetOrder><OrderId>int</OrderId></GetOrder></soap:Body></soap:Envelope>")
             f.GetType().GetMethod("OpenFile", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {wd & "order.xml", False})
             f.txtURL.Text = s.Url
             Dim n = f.tabControlReceived.TabCount
@@ -68,8 +68,8 @@ Public Class WsdlTests
                                              Ok()(d)
                                          End Sub)
             Dim w = Tab(f.tabControlReceived, "WSDL")
-            Assert.Contains("name=""OrderId""", w)
-            Assert.Contains("name=""Status""", w)
+            Assert.Contains("name=""OrderId"" type=""s:int""", w)
+            Assert.Contains("name=""Status"" type=""s:string""", w)
             Assert.Contains("location=""" & s.Url, w)
         End Using
     End Sub
