@@ -71,6 +71,8 @@ namespace LORVATRO.UI
             rtx2.TextChanged += delegate { Numbers(rtx2, numberLabel2); };
             rtx.VScroll += delegate { Numbers(rtx, numberLabel); };
             rtx2.VScroll += delegate { Numbers(rtx2, numberLabel2); };
+            rtx.SizeChanged += delegate { Numbers(rtx, numberLabel); };
+            rtx2.SizeChanged += delegate { Numbers(rtx2, numberLabel2); };
 
             FormatXMLToolStripMenuItem.Click += delegate { Format(rtx); };
             ToolStripMenuItem2.Click += delegate { Format(rtx2); };
