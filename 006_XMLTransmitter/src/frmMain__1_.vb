@@ -86,10 +86,9 @@ Partial Public Class frmMain
     Private Sub numTimeout_OnTextChangedLORVATRO(ByVal sender As Object, ByVal e As System.EventArgs) Handles numTimeout.OnTextChangedLORVATRO
         Try
 
-            ' Convert.ToInt16 throws for text that is not a number or is above 32767, and the
-            ' Catch then resets the value to 10. So 20000 is capped to 15032, but 40000 becomes 10
-            ' and is logged.
-            If Convert.ToInt16(numTimeout.Value) > 15032 Then
+            ' Convert.ToInt32 throws for text that is not a number, and the Catch then resets the
+            ' value to 10 and logs it. A value above 15032 is capped to 15032.
+            If Convert.ToInt32(numTimeout.Value) > 15032 Then
                 MessageBox.Show("Maximum allowed timeout is: 15032", LORVATRO.UI.msgboxLORVATRO.dlg.ALERT)
                 numTimeout.Caption = 15032
             End If
