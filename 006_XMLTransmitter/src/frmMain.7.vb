@@ -305,10 +305,8 @@ Partial Public Class frmMain
 
             Dim p As Integer
             Try
-                ' A tab name that is already a column name makes Columns.Add throw, and the outer
-                ' Catch then skips every later request tab. The save itself goes on.
                 For p = 1 To tabControlSend.TabPages.Count - 1 Step 1
-                    x = tabControlSend.TabPages(p).Name
+                    x = "tab_" & p
                     tbl.Columns.Add(x)
 
                     ' Store to DataSet Tabpage Request.
@@ -381,7 +379,7 @@ Partial Public Class frmMain
             Try
                 For z = 1 To tabControlReceived.TabPages.Count - 1 Step 1
                     If tabControlReceived.TabPages(z).Name <> "TabPage" Then
-                        s = tabControlReceived.TabPages(z).Name
+                        s = "received_tab_" & z
 
                         If s.IndexOf("received_tab_") = -1 Then
                             ' Received tabs are renamed into the "received_tab_" namespace so

@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports LORVATRO.Var
 Imports Xunit
 
-' Jobs B1, B3, B5, B8, B10 (request tabs), C1 and C2 (configurations), D5 and D2 (exit, next start).
+' Jobs B1, B3, B5, B6, B8, B10 (request tabs), C1 and C2 (configurations), D5 and D2 (exit, next start).
 Public Class TabsTests
 
     ' The file dialog gets the file and its Open or Save button is clicked; a message box is closed.
@@ -102,6 +102,27 @@ Public Class TabsTests
             Assert.Equal({"order"}, Tabs(f.tabControlSend))
             Assert.Equal("<order/>", Editor(f.tabControlSend.TabPages(1)).Text)
             Assert.Equal("<answer/>", Editor(f.tabControlReceived.TabPages(1)).Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SavedConfigurationKeepsEveryTabAfterSaveAs()
+        Dim wd = NewWorkingDirectory()
+        Dim config = wd & "session.xml"
+        Using f = Start()
+            Run(f, "btnBlankLeft_myClick")
+            Editor(f.tabControlSend.SelectedTab).Text = "<first/>"
+            Run(f, "btnBlankLeft_myClick")
+            Editor(f.tabControlSend.SelectedTab).Text = "<second/>"
+            Run(f, "btnSaveSend_Click")
+            f.tabControlSend.SelectedIndex = 1
+            Run(f, "btnSaveAS_myClick", Choose(wd & "first.xml"))
+            Run(f, "btnSaveConfig_Click", Choose(config))
+        End Using
+        NewWorkingDirectory()
+        Using f = Start()
+            Run(f, "OpenConfigurationToolStripMenuItem_Click", Choose(config))
+            Assert.Equal({"<second/>", "<first/>"}, f.tabControlSend.TabPages.Cast(Of TabPage)().Skip(1).Select(Function(t) Editor(t).Text))
         End Using
     End Sub
 
