@@ -268,7 +268,7 @@ Partial Public Class frmMain
         Dim fileName As String
         Dim Directory As String
         Try
-            Directory = returnValue("savetxtXMLLabel", LocalSetting)
+            Directory = returnValue("savetxtXML", LocalSetting)
         Catch
             Directory = ""
 
@@ -277,7 +277,7 @@ Partial Public Class frmMain
         fileName = DLGopen(dlgType.xml, Directory)
 
         If Not fileName Is Nothing AndAlso fileName.Length > 0 Then
-            ' The folder is kept for the next open when no folder is stored under savetxtXMLLabel.
+            ' The folder is kept for the next open when no folder is stored under savetxtXML.
             OpenConfigurationFileDialogLastPath = System.IO.Path.GetDirectoryName(fileName)
             Dim sr As IO.StreamReader
             sr = New IO.StreamReader(fileName)

@@ -322,7 +322,7 @@ Partial Public Class frmMain
         ' to end with a separator.
         If initDir Is Nothing Then
             dlgTempfile.InitialDirectory = SharedVariables.WorkingDirectory & "XML\" & Me.LogDirectory & "\"
-        ElseIf initDir.IndexOf(":") <> -1 Then
+        ElseIf IO.Path.IsPathRooted(initDir) Then
             dlgTempfile.InitialDirectory = initDir
         Else
             dlgTempfile.InitialDirectory = SharedVariables.WorkingDirectory & initDir
@@ -351,7 +351,7 @@ Partial Public Class frmMain
 
         If initDir Is Nothing Then
             dlgTempfile.InitialDirectory = SharedVariables.WorkingDirectory & "XML\" & Me.LogDirectory & "\"
-        ElseIf initDir.IndexOf(":") <> -1 Then
+        ElseIf IO.Path.IsPathRooted(initDir) Then
             dlgTempfile.InitialDirectory = initDir
         Else
             dlgTempfile.InitialDirectory = SharedVariables.WorkingDirectory & initDir
@@ -386,11 +386,11 @@ Partial Public Class frmMain
             dlgTempfile.FileName = fileName
         End If
         dlgTempfile.AddExtension = True
-        ' Nothing uses the log directory, a path without ":" is taken relative to
-        ' WorkingDirectory, and one with ":" is used as it is.
+        ' Nothing uses the log directory, a relative path is taken relative to
+        ' WorkingDirectory, and a rooted one is used as it is.
         If init Is Nothing Then
             dlgTempfile.InitialDirectory = SharedVariables.WorkingDirectory & "XML\" & Me.LogDirectory & "\"
-        ElseIf init.IndexOf(":") = -1 Then
+        ElseIf Not IO.Path.IsPathRooted(init) Then
             dlgTempfile.InitialDirectory = SharedVariables.WorkingDirectory & init
         Else
             dlgTempfile.InitialDirectory = init
@@ -416,7 +416,7 @@ Partial Public Class frmMain
         dlgTempfile.AddExtension = True
         If init Is Nothing Then
             dlgTempfile.InitialDirectory = SharedVariables.WorkingDirectory & "XML\" & Me.LogDirectory & "\"
-        ElseIf init.IndexOf(":") = -1 Then
+        ElseIf Not IO.Path.IsPathRooted(init) Then
             dlgTempfile.InitialDirectory = SharedVariables.WorkingDirectory & init
         Else
             dlgTempfile.InitialDirectory = init

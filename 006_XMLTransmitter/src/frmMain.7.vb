@@ -562,7 +562,7 @@ Partial Public Class frmMain
         Dim sopenConfig As String
 
         Try
-            sopenConfig = LORVATRO.config.options.returnValue("savetxtXMLLabel", LocalSetting)
+            sopenConfig = LORVATRO.config.options.returnValue("savetxtXML", LocalSetting)
         Catch
             sopenConfig = ""
         End Try
@@ -832,7 +832,7 @@ Partial Public Class frmMain
         Dim sopenConfig As String
 
         Try
-            sopenConfig = LORVATRO.config.options.returnValue("savetxtXMLLabel", LocalSetting)
+            sopenConfig = LORVATRO.config.options.returnValue("savetxtXML", LocalSetting)
         Catch
             sopenConfig = ""
         End Try

@@ -287,7 +287,7 @@ Partial Public Class frmMain
         Try
             ' A missing option or an empty value falls back to the folder last used in a file
             ' dialog.
-            mFolder = LORVATRO.config.options.returnValue("savetxtXMLLabel", LocalSetting)
+            mFolder = LORVATRO.config.options.returnValue("savetxtXML", LocalSetting)
         Catch
             mFolder = ""
         End Try
