@@ -92,22 +92,22 @@ Partial Public Class frmMain
     Private Sub UpdateView(ByVal e As viewType, ByVal state As Boolean)
         Select Case e
             Case viewType.Log
-                ' A state of True collapses the panel. Left and Right are the two halves of
-                ' SplitContainer3.
+                ' A state of True collapses the panel. Left is SplitContainer3's request half
+                ' (Panel1), Right its response half (Panel2).
                 SplitContainer1.Panel2Collapsed = state
             Case viewType.Left
-                SplitContainer3.Panel2Collapsed = state
+                SplitContainer3.Panel1Collapsed = state
             Case viewType.Headers
                 SplitContainer2.Panel2Collapsed = state
             Case viewType.Right
-                SplitContainer3.Panel1Collapsed = state
+                SplitContainer3.Panel2Collapsed = state
         End Select
         RefreshControls()
     End Sub
     Private Sub btnView_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnView.myClick
         ' The flags are visibility values in the order Log, Headers, Left, Right. The form is
         ' modeless and kept on top.
-        Dim frmView1 As frmView = New frmView(Not Me.SplitContainer1.Panel2Collapsed, Not Me.SplitContainer2.Panel2Collapsed, Not Me.SplitContainer3.Panel2Collapsed, Not Me.SplitContainer3.Panel1Collapsed)
+        Dim frmView1 As frmView = New frmView(Not Me.SplitContainer1.Panel2Collapsed, Not Me.SplitContainer2.Panel2Collapsed, Not Me.SplitContainer3.Panel1Collapsed, Not Me.SplitContainer3.Panel2Collapsed)
         frmView1.Show()
         frmView1.TopMost = True
     End Sub
