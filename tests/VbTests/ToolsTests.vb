@@ -174,7 +174,8 @@ Public Class ToolsTests
             box("Right").Checked = False
             Assert.False(f.SplitContainer1.Panel2Collapsed)
             Assert.True(f.SplitContainer2.Panel2Collapsed)
-            Assert.True(f.SplitContainer3.Panel1Collapsed)
+            Assert.False(f.tabControlReceived.Visible)
+            Assert.True(f.tabControlSend.Visible)
             view.Close()
         End Using
     End Sub
