@@ -386,7 +386,7 @@ namespace LORVATRO.UI
             int at = rtx.Find(text, Math.Min(rtx.SelectionStart + rtx.SelectionLength, rtx.TextLength), RichTextBoxFinds.None);
             if (at < 0) at = rtx.Find(text, 0, RichTextBoxFinds.None);
             if (at < 0) MessageBox.Show("\"" + text + "\" was not found.", msgboxLORVATRO.dlg.Information);
-            else { rtx.Focus(); rtx.ScrollToCaret(); }
+            else { rtx.Focus(); rtx.Select(at, text.Length); rtx.ScrollToCaret(); }
         }
 
         private void SetFont(Font font)
