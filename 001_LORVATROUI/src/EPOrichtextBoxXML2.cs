@@ -73,6 +73,8 @@ namespace LORVATRO.UI
             rtx2.VScroll += delegate { Numbers(rtx2, numberLabel2); };
             rtx.SizeChanged += delegate { Numbers(rtx, numberLabel); };
             rtx2.SizeChanged += delegate { Numbers(rtx2, numberLabel2); };
+            rtx.VisibleChanged += delegate { Numbers(rtx, numberLabel); };
+            rtx2.VisibleChanged += delegate { Numbers(rtx2, numberLabel2); };
 
             FormatXMLToolStripMenuItem.Click += delegate { Format(rtx); };
             ToolStripMenuItem2.Click += delegate { Format(rtx2); };
