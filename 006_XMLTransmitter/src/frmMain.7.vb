@@ -381,14 +381,6 @@ Partial Public Class frmMain
                     If tabControlReceived.TabPages(z).Name <> "TabPage" Then
                         s = "received_tab_" & z
 
-                        If s.IndexOf("received_tab_") = -1 Then
-                            ' Received tabs are renamed into the "received_tab_" namespace so
-                            ' their columns cannot clash with request tab columns of the same base
-                            ' name, for example "tab_1" becomes "received_tab_1".
-                            s = s.Replace("tab_", "received_tab_")
-
-                        End If
-
                         tbl.Columns.Add(s)
 
                         ' Every save writes each response to a new Response_<guid>.xml file under
