@@ -204,13 +204,15 @@ Partial Public Class frmOptionXMLTransmitter
 
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.myClick
 
-        Dim msg As New msgboxLORVATRO(msgboxLORVATRO.dlg.YesNo, "Save changes?", Var.SharedVariables.ApplicationName, "", "")
+        ' No saves nothing, and the dialog stays open.
+        If LORVATRO.UI.MessageBox.Show("Save changes?", msgboxLORVATRO.dlg.YesNo) <> MsgBoxResult.Yes Then Exit Sub
 
         Try
-            ' On failure the error is shown, but the dialog still closes with OK below.
+            ' On failure the error is shown and the dialog stays open.
             SaveConfig()
         Catch
             Dim msg1 As New msgboxLORVATRO(msgboxLORVATRO.dlg.OK, "Saving was not successfull!" & ChrW(13) & ChrW(10) & Err.Description, Var.SharedVariables.ApplicationName, "", "")
+            Exit Sub
         End Try
 
         Me.DialogResult = DialogResult.OK
@@ -345,7 +347,7 @@ Partial Public Class frmOptionXMLTransmitter
         btncl.AddExtension = True
         btncl.DefaultExt = "*.exe"
         btncl.Filter = "*.exe | *.exe"
-        btncl.ShowDialog()
+        If btncl.ShowDialog() <> DialogResult.OK Then Exit Sub
         If Not File.Exists(btncl.FileName) Then
             Dim msg As New msgboxLORVATRO(msgboxLORVATRO.dlg.OK, "Wrong load file name.", Var.SharedVariables.ApplicationName, "", "")
         Else

@@ -6,8 +6,9 @@ Imports LORVATRO.UI
 Public Class frmXMLOfficeOption
     Inherits LORVATRO.UI.frmUI
     ''' <summary>
-    ''' Base folder for the options file, used by the first constructor. "config\options.xml" is
-    ''' appended with no separator, so it must end with one: "app\" gives "app\config\options.xml".
+    ''' Base folder for the options file: the first constructor's, or the working directory for the
+    ''' proxy-settings constructor. "config\options.xml" is appended with no separator, so it must
+    ''' end with one: "app\" gives "app\config\options.xml".
     ''' </summary>
     Private pFile As String
     Public Sub New(ByVal file As String)
@@ -26,6 +27,7 @@ Public Class frmXMLOfficeOption
         InitializeComponent()
 
         ' Agregar cualquier inicialización después de la llamada a InitializeComponents()
+        pFile = LORVATRO.Var.SharedVariables.WorkingDirectory
         Try
             ' Convert.ToBoolean accepts only "True" or "False" in any case, and Nothing gives
             ' False. Any other text throws, and the checkbox keeps its designer default of
@@ -39,8 +41,13 @@ Public Class frmXMLOfficeOption
     End Sub
 
     Private Sub btnSave_myClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.myClick
-        SaveConfig(pFile)
-        ' This is set to OK even if saving failed, because SaveConfig swallows every exception.
+        Try
+            SaveConfig(pFile)
+        Catch
+            ' A failed save is shown and the dialog stays open.
+            Dim msg As New msgboxLORVATRO(msgboxLORVATRO.dlg.OK, "Saving was not successfull!" & ChrW(13) & ChrW(10) & Err.Description, LORVATRO.Var.SharedVariables.ApplicationName, "", "")
+            Exit Sub
+        End Try
         DialogResult = DialogResult.OK
         Close()
     End Sub
@@ -53,9 +60,10 @@ Public Class frmXMLOfficeOption
             Dim ds As DataSet = LORVATRO.config.options.GetTable(file)
             Dim bContinue As Boolean = False
             Dim value As String = Nothing
-            ' Settings live only in row 0. An empty table makes the save fail silently.
+            ' Settings live only in row 0. An error reaches the caller.
             Dim dt As DataTable = ds.Tables(0)
             For Each cc As Object In Me.Controls
+                value = Nothing
                 If TypeOf cc Is LORVATRO.UI.EPOtextbox Then
                     value = cc.Text
                     bContinue = True
@@ -89,6 +97,7 @@ Public Class frmXMLOfficeOption
             If bContinue Then ds.WriteXml(file)
             dt = Nothing
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 

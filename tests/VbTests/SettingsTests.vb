@@ -32,6 +32,9 @@ Public Class SettingsTests
             f.Show()
             Application.DoEvents()
             CObj(f.Controls.Find("savetxtPort", True)(0)).Value = "8082"
+            ' No to "Save changes?" saves nothing.
+            Run(f, "btnSave_Click", Sub(m) m.DialogResult = DialogResult.No)
+            Assert.Equal("", returnValue("savetxtPort", wd))
             CObj(f.Controls.Find("savetxtproxyPass", True)(0)).Value = "proxy pw"
             Run(f, "btnSave_Click")
         End Using
@@ -39,6 +42,24 @@ Public Class SettingsTests
         Assert.Equal("proxy pw", myCode.makeCode(returnValue("savetxtproxyPass", wd), myCode.enm.Decrypt))
         Assert.Equal("10", returnValue("savenumTimeOut", wd))
         Assert.Equal("http://127.0.0.1:1/", returnValue("savetxtlastURL", wd))
+    End Sub
+
+    <Fact>
+    Public Sub ProxyDialogSavesIntoTheWorkingFolder()
+        Dim wd = NewWorkingDirectory()
+        Dim save = Function()
+                       Using f As New frmXMLOfficeOption("", "", "True", "proxy.host", "proxy user", "")
+                           f.Show()
+                           Application.DoEvents()
+                           Run(f, "btnSave_myClick")
+                           Return f.DialogResult
+                       End Using
+                   End Function
+        Assert.Equal(DialogResult.OK, save())
+        Assert.Equal("proxy.host", returnValue("savetxtfireHost", wd))
+        ' An options file that cannot be read is reported, and the dialog does not close with OK.
+        File.WriteAllText(wd & "config\options.xml", "<options>")
+        Assert.NotEqual(DialogResult.OK, save())
     End Sub
 
     <Fact>
