@@ -88,7 +88,10 @@ namespace TelreDor
 			string output				= "";
 			
 			if (EPOXML.Length == 0)
+			{
+				Success = false;
 				return "Source xml is empty please save file.";
+			}
 
 			
 			try
@@ -247,14 +250,12 @@ namespace TelreDor
 			catch(Exception exp)
 			{
 				Success = false;
-				output = "Element value for " + OperationElementName + " in the function FindOperationNameEPOFM:" + exp.Message;
+				return "Element value for " + OperationElementName + " in the function FindOperationNameEPOFM:" + exp.Message;
 			}
 
 			if(output == "")
 			{
 				Success = false;
-				// On an exception, output already holds the error text, so it never equals "" and
-				// Success stays false from the catch.
 				output = output + "Element value for " + OperationElementName +" not found in the response from SAP FM, element name EPOFMIF_OPERATION.";
 			}
 			else
@@ -345,11 +346,11 @@ namespace TelreDor
 		private void FindType(System.Uri URL)
 		{
 			// Detection only looks for ".asmx" in the path. A missing SOAPAction only shows a
-			// message; generation still continues.
+			// message, and only when message boxes are allowed; generation still continues.
 			if (URL.LocalPath.IndexOf(".asmx")!=-1)
 			{
 				pType		= eType.Microsoft;
-				if(this.pSoapAction == "")
+				if(this.pSoapAction == "" && this.pShowMessageBox)
 				{
 					LORVATRO.UI.MessageBox.Show("Microsoft Web Service need to have a HTTP header SOAPaction defined.", LORVATRO.UI.msgboxLORVATRO.dlg.Error);
 				}
@@ -387,7 +388,7 @@ namespace TelreDor
 			}
 			catch(Exception exp)
 			{
-				return "CreateTypes->" + exp.Message;
+				throw new Exception("CreateTypes->" + exp.Message);
 			}
 			return output;
 		}

@@ -26,6 +26,7 @@ namespace TelreDor
 		{
 			myWSDLComplexType		tempcomplex;
 			bool					usecomplextype;
+			bool					found;
 
 			usecomplextype			= false;
 
@@ -48,7 +49,7 @@ namespace TelreDor
 				}
 				else
 				{
-					usecomplextype			= false;
+					found					= false;
 					for(int ii = 0;ii <= a.Count - 1;ii++)
 					{
 						tempcomplex							= new myWSDLComplexType();
@@ -59,11 +60,12 @@ namespace TelreDor
 								"  <s:element minOccurs=\"0\" maxOccurs=\"1\" name=\"" 
 								+ ComplexNode.ChildNodes[i].LocalName + "\" type=\"tns:" + 
 								tempcomplex.ClassName + "\"/>";
-							// A later unmatched element child does not reset this to false; the
-							// result reflects the last element child that was checked.
-							usecomplextype		= true;
+							found				= true;
 						}
 					}
+					// One element child without a known type makes the whole type unusable.
+					if(!found)
+						usecomplextype	= false;
 				}
 			}
 			this.pBody				+= "  </s:sequence>";

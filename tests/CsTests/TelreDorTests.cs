@@ -68,6 +68,35 @@ public class TelreDorTests
 			+ "<GetOrder xmlns=\"urn:example:exc:orders\"><OrderId>string</OrderId><Client>string</Client></GetOrder></soap:Body></soap:Envelope>", request);
 	}
 
+	[Fact]
+	public void CreateWSDLFailuresComeBackAsFailures()
+	{
+		CreateWSDL create = new CreateWSDL();
+		bool ok = true;
+		Assert.StartsWith("Element value for EPOFMIF_OPERATION", create.FindOperationNameEPOFM("<exc>", ref ok, "EPOFMIF_OPERATION"));
+		Assert.False(ok);
+		// A response that is not XML: Create gives its error, not a WSDL holding the error text.
+		Assert.StartsWith("Create WSDL ->CreateTypes->", create.Create(new Uri("http://127.0.0.1:1/svc/Orders"), Request, "no xml", "urn:t/GetOrder", false));
+		// An .asmx service without SOAPAction, with message boxes off: no dialog opens.
+		bool shown = false;
+		System.Windows.Forms.Timer timer = new System.Windows.Forms.Timer { Interval = 100 };
+		timer.Tick += delegate { foreach (System.Windows.Forms.Form f in System.Windows.Forms.Application.OpenForms.Cast<System.Windows.Forms.Form>().ToList()) { shown = true; f.Close(); } };
+		timer.Start();
+		Assert.StartsWith("<?xml", create.Create(new Uri("http://127.0.0.1:1/svc/Orders.asmx"), Request, Response, "", false));
+		timer.Stop();
+		Assert.False(shown);
+	}
+
+	[Fact]
+	public void ComplexTypeWithAnUnknownChildTypeIsNotUsable()
+	{
+		XmlDocument doc = new XmlDocument();
+		doc.LoadXml("<Order><Id>string</Id><Lines><Line>string</Line></Lines><Address><City>string</City></Address></Order>");
+		myWSDLComplexType address = new myWSDLComplexType { Name = "Address", ClassName = "Address" };
+		ArrayList types = new ArrayList { address };
+		Assert.False(new myWSDLComplexType().CreateComplexTypeBasic(doc.DocumentElement, ref types));
+	}
+
 	static string Here([CallerFilePath] string path = "")
 	{
 		return path;
