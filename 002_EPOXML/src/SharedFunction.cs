@@ -22,14 +22,13 @@ namespace EPOXML
         {
             System.IO.FileInfo thisFile = new System.IO.FileInfo(FileName);
             long FileSai = thisFile.Length;
-            System.IO.FileStream fileStream = new System.IO.FileStream(FileName,
+            using System.IO.FileStream fileStream = new System.IO.FileStream(FileName,
             System.IO.FileMode.Open, System.IO.FileAccess.Read);
-            System.IO.BinaryReader binaryReader = new System.IO.BinaryReader(fileStream);
+            using System.IO.BinaryReader binaryReader = new System.IO.BinaryReader(fileStream);
             // Convert.ToInt32 throws OverflowException for files over 2 GB; an empty file yields
             // an empty array and an empty Base64 string.
             byte[] textBytes = binaryReader.ReadBytes(System.Convert.ToInt32(FileSai));
-            // Streams are closed only on success; an exception while reading leaves them open
-            // until finalized.
+            // Closed here on success; on an exception the using declarations close them.
             binaryReader.Close(); fileStream.Close();
             string base64String = System.Convert.ToBase64String(textBytes);
             return base64String;
