@@ -170,19 +170,19 @@ Public Class ProtocolThread
 
         RespXML = HTTP1.SendData(pUrl, pUserName, pPassword, pTimeOut, aLORVATRO_R, HttpMethod, pLORVATRO_H, pData, errstring, pCertificateFile, pIsText, _saveChboxUseFireWall, dlgHost, dlgUser, dlgPass, socketDialog, HttpStatusCode)
         nChar = RespXML.Length
-        m_sender.BeginInvoke(CallBackMethod, RespXML, nChar, pCharSet, aLORVATRO_R, Nothing, Thread.CurrentThread.Name, pStartDate, pCreateNEw)
+        m_sender.BeginInvoke(CallBackMethod, RespXML, nChar, pCharSet, aLORVATRO_R, Nothing, Thread.CurrentThread.Name, pStartDate, pCreateNEw, socketDialog)
     End Sub
 
     Sub BeginProcessingGETftp()
         Dim RespXML As String = ""
         Dim nChar As Integer = 0
         Dim errstring As Boolean
-        ' The Uri is built outside the Try, so an invalid pUrl throws here and no callback reaches
-        ' the form.
-        Dim ftpUri As New System.Uri(pUrl)
+        Dim ftpUri As System.Uri
         System.Threading.Thread.CurrentThread.IsBackground = True
         Dim i As Integer
         Try
+            ' An invalid pUrl throws here, and its error reaches the form as the listing.
+            ftpUri = New System.Uri(pUrl)
             Dim path As String = ftpUri.AbsolutePath
 
             If (Not ftpUri.Segments(ftpUri.Segments.Length - 1).ToString.IndexOf(".") = -1) Then
@@ -214,7 +214,7 @@ Public Class ProtocolThread
             errstring = False
 
         End Try
-        m_sender.BeginInvoke(CallBackMethod, RespXML, nChar, pCharSet, aLORVATRO_R, Nothing, Thread.CurrentThread.Name, pStartDate, pCreateNEw)
+        m_sender.BeginInvoke(CallBackMethod, RespXML, nChar, pCharSet, aLORVATRO_R, Nothing, Thread.CurrentThread.Name, pStartDate, pCreateNEw, pHttpText)
 
     End Sub
 

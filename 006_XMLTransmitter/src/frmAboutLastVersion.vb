@@ -21,7 +21,12 @@ Public Class frmAboutLastVersion
         Dim proxyPassword, proxyUsername, firehost, strData As String
         Dim ubuild As Integer
         proxyUsername = LORVATRO.config.options.returnValue("savetxtproxyUser", Var.SharedVariables.WorkingDirectory)
-        useDirectConnection = LORVATRO.config.options.returnValue("saveChboxUseFireWall", Var.SharedVariables.WorkingDirectory)
+        Try
+            ' A flag that was never saved reads as "" and means no proxy.
+            useDirectConnection = Convert.ToBoolean(LORVATRO.config.options.returnValue("saveChboxUseFireWall", Var.SharedVariables.WorkingDirectory))
+        Catch
+            useDirectConnection = False
+        End Try
         proxyPassword = LORVATRO.config.options.returnValue("savetxtproxyPass", Var.SharedVariables.WorkingDirectory)
         firehost = LORVATRO.config.options.returnValue("savetxtfireHost", Var.SharedVariables.WorkingDirectory)
         strData = oHttp.GetData("http://www.vendor.example/myLastVersion.php", "", "", 10, headervaluesIN, "GET", headervaluesOUT, False, Nothing, useDirectConnection, firehost, proxyUsername, proxyPassword)
@@ -31,13 +36,14 @@ Public Class frmAboutLastVersion
         Try
             ' Skips "build" plus one separator character. For "Version 2.1 build 345", IndexOf
             ' gives 12 and the text from 18 is "345", so ubuild is 345. A missing marker, a null
-            ' reply or a non-numeric tail throws and ends up as 0.
+            ' reply or a non-numeric tail throws: the check failed, and the user is told so.
             ubuild = strData.Substring(strData.IndexOf("build") + 6)
         Catch ex As Exception
             ubuild = 0
+            lblDownload.Enabled = False
+            LORVATRO.UI.MessageBox.Show("The latest version could not be read.", LORVATRO.UI.msgboxLORVATRO.dlg.Warning)
+            Exit Sub
         End Try
-        ' When ubuild falls back to 0, a non-negative pbuild reports the latest version and the
-        ' link stays disabled.
         If pbuild < ubuild Then
             lblDownload.Enabled = True
             LORVATRO.UI.MessageBox.Show("There is a new build of the current version.", LORVATRO.UI.msgboxLORVATRO.dlg.OK)

@@ -239,12 +239,11 @@ Partial Public Class frmMain
 
             ver1 = CType(Var.SharedVariables.VersionMajor(), String) & "." & CType(Var.SharedVariables.VersionMinor(), String) & "." & CType(Var.SharedVariables.Build(), String)
 
-            ' Versions are compared as the integers formed by their digits once the dots are
-            ' removed. 2.4.1 becomes 241 and 2.5.0 becomes 250, so 241 < 250 reports a newer
-            ' version. A part that is not numeric throws and ends in False.
-            Dim s As String = ver2.Replace(".", "")
-            Dim p As String = ver1.Replace(".", "")
-            If CType(p, Integer) < CType(s, Integer) Then
+            ' Versions are compared part by part, so 2.4.10 is newer than 2.4.9. A part that is not
+            ' numeric throws and ends in False.
+            Dim s As Version = New Version(ver2)
+            Dim p As Version = New Version(ver1)
+            If p < s Then
 
                 Return True
             Else
@@ -330,7 +329,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub tabControlReceived_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tabControlReceived.DragEnter
+    Private Sub tabControlReceived_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tabControlReceived.DragEnter
         If (e.Data.GetDataPresent(DataFormats.FileDrop)) Then
             e.Effect = DragDropEffects.Copy
         Else
@@ -339,7 +338,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub tabControlReceived_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tabControlReceived.DragDrop
+    Private Sub tabControlReceived_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tabControlReceived.DragDrop
         Try
             Dim filelist As Array
             filelist = e.Data.GetData(DataFormats.FileDrop)
@@ -544,9 +543,11 @@ Partial Public Class frmMain
                 End If
             End If
         Catch ex As Exception
-            ' Any exception here ends the handler without a message.
+            ' Any exception here ends the handler with its message.
+            MessageBox.Show(ex.Message, msgboxLORVATRO.dlg.Warning)
             Return
-
+        Finally
+            Cursor = Cursors.Arrow
         End Try
     End Sub
 
@@ -665,7 +666,7 @@ Partial Public Class frmMain
                 BadContent = " LORVATRO IF request error- " & ex.Message
                 createBlankPage(False, "", BadContent, False, True, "Error")
                 result = "error"
-                Exit Try
+                Return result
             End Try
 
             Try
@@ -677,7 +678,7 @@ Partial Public Class frmMain
                 BadContent = " LORVATRO IF response error- " & ex.Message
                 createBlankPage(False, "", BadContent, False, True, "Error")
                 result = "error"
-                Exit Try
+                Return result
             End Try
 
             AddInfoText("Creation WSDL: request and response created", Now, Now, True)

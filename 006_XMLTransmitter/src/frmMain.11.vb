@@ -219,13 +219,15 @@ Partial Public Class frmMain
 
 		End If
 		Dim wsdlCreate As New TelreDor.CreateWSDL
-		Dim uri As New Uri(url)
+		Dim uri As Uri
 		Dim tabSend As New TabPage
 		tabSend = tabControlSend.SelectedTab
 		Dim reqXML As String = ""
 		Dim respXML As String = ""
 
 		Try
+			' An address that is no URL is reported by the Catch below, and the cursor comes back.
+			uri = New Uri(url)
 			Try
 				' The request text is the rtx of the tab's editor (the panels' order inside its split
 				' containers differs between runtimes). Any exception here, including a tab without
@@ -355,7 +357,7 @@ Partial Public Class frmMain
 					LORVATRO.UI.MessageBox.Show("Please open EXC IF xml file in the response.", LORVATRO.UI.msgboxLORVATRO.dlg.Informations)
 					Exit Sub
 				End If
-				fileNameWSDL = System.IO.Path.GetTempFileName()
+				fileNameWSDL = System.IO.Path.Combine(System.IO.Path.GetTempPath(), System.IO.Path.GetRandomFileName())
 				Dim result As String
 				result = Me.CreateEPOFMIFWSDLNew(strXML, False, UseXSD)
 			Else
@@ -710,9 +712,15 @@ Partial Public Class frmMain
 	Private Sub btnFormating_myClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFormating.myClick
 		Me.Cursor = Cursors.WaitCursor
 		Dim rtx As LORVATRO.UI.EPOrichtextBoxXML2
-		rtx = tabControlSend.TabPages(Me.tabControlSend.SelectedIndex).Controls(0)
-		rtx.FormatXML1(True)
-		Me.Cursor = Cursors.Arrow
+		Try
+			' On the fixed request tab the cast throws; the error is logged.
+			rtx = tabControlSend.TabPages(Me.tabControlSend.SelectedIndex).Controls(0)
+			rtx.FormatXML1(True)
+		Catch
+			AddInfoText(Err.Description, Now, Now, "Alert")
+		Finally
+			Me.Cursor = Cursors.Arrow
+		End Try
 	End Sub
 
 	Private Sub EpOlabelProgram_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles EpOlabelProgram.Click

@@ -58,11 +58,16 @@ Partial Public Class frmMain
 
     Private Sub EpObutton1_myClick_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EpObutton1.myClick
         Me.Cursor = Cursors.WaitCursor()
-        ' Expects the selected tab's first control to be an EPOrichtextBoxXML2; with no tab
-        ' selected SelectedIndex is -1 and the lookup throws.
-        Dim rich As EPOrichtextBoxXML2 = CType(tabControlReceived.TabPages(tabControlReceived.SelectedIndex).Controls(0), EPOrichtextBoxXML2)
-        rich.FormatXML1(True)
-        Me.Cursor = Cursors.Arrow
+        Try
+            ' Expects the selected tab's first control to be an EPOrichtextBoxXML2; on the fixed
+            ' response tab, or with no tab selected, the lookup throws and the error is logged.
+            Dim rich As EPOrichtextBoxXML2 = CType(tabControlReceived.TabPages(tabControlReceived.SelectedIndex).Controls(0), EPOrichtextBoxXML2)
+            rich.FormatXML1(True)
+        Catch
+            AddInfoText(Err.Description, Now, Now, "Alert")
+        Finally
+            Me.Cursor = Cursors.Arrow
+        End Try
     End Sub
 
     ''' <summary>
@@ -226,6 +231,7 @@ Partial Public Class frmMain
             Catch ex As Exception
                 res = ""
                 LORVATRO.UI.MessageBox.Show("Please open EXC IF xml file in the request.", dlgType.txt)
+                Exit Sub
             End Try
             tag = CType(tabControlSend.SelectedTab.Tag, TagControlClass)
             If tag Is Nothing Then

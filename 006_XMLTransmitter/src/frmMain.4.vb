@@ -231,7 +231,7 @@ Partial Public Class frmMain
             End If
 
         'add external programs
-        If Not dt.Rows(0) Is Nothing Then
+        If dt.Rows.Count > 0 Then
             ' Only the first row of the options table is read.
             dr = dt.Rows(0)
             ListBoxexternalPrograms = "ListBoxexternalPrograms"
@@ -300,7 +300,8 @@ Partial Public Class frmMain
             Me.lstInfo.Items(0).Selected = True
             Me.lstInfo.FocusedItem = Me.lstInfo.Items(0)
         Catch
-            AddInfoText(Err.Description, Now, Now, "Alert")
+            ' The list itself failed, so the error cannot go into it.
+            Debug.WriteLine(Err.Description)
         End Try
     End Sub
     Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
@@ -379,7 +380,7 @@ Partial Public Class frmMain
         Dim s As String = extension & " files (*." & extension & ")|*." & extension & ";|"
 
         dlgTempfile.Filter = s & "XML files (*.xml)|*.xml;|XSD files (*.xsd)|*.xsd;|WSDL files (*.wsdl)|*.wsdl;|txt files (*.txt)|*.txt;|All files (*.*)|*.*"
-        If IO.Path.GetExtension(fileName).Length > 0 Then
+        If Len(IO.Path.GetExtension(fileName)) > 0 Then
             dlgTempfile.DefaultExt = extension
         End If
         If Not fileName Is Nothing Then

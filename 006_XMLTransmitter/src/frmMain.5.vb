@@ -170,6 +170,8 @@ Partial Public Class frmMain : Inherits LORVATRO.UI.frmUImain
 
                     Dim TC As New TagControlClass
                     TC = CType(tabControlSend.TabPages(j).Tag, TagControlClass)
+                    ' A tab without a Tag holds no saved request and is skipped.
+                    If TC Is Nothing Then Continue For
 
                     file = TC.FileName
                     SendFile(file, j - 1, createTabs, bStore)

@@ -233,10 +233,8 @@ Partial Public Class frmMain
                             tab__0.Tag = tg
                             txtConfigurationFile.Text = fileXML
                             txtCurrentFile.Text = tg.FileName
-                            ' From here on fileXML holds this tab's document path, not the
-                            ' configuration path. LoadSTREAM1 reads it, and the next tab's
-                            ' FileNameConfig is taken from it.
-                            fileXML = tg.FileName
+                            ' fileXML stays the configuration path, so every tab's FileNameConfig
+                            ' names the configuration.
                         End If
                         'to protect against wildcards in fieldnames
                         Dim previousI As Integer = 0
@@ -281,7 +279,6 @@ Partial Public Class frmMain
                             TabPage.Tag = tg
                             txtConfigurationFile.Text = fileXML
                             txtCurrentFile.Text = tg.FileName
-                            fileXML = tg.FileName
                             ' Captions are cut to 15 characters plus "...", so
                             ' "PurchaseOrderRequest" shows as " PurchaseOrderRe...".
                             If FileName.Length > 15 Then FileName = FileName.Substring(0, 15) + "..."
@@ -326,7 +323,7 @@ Partial Public Class frmMain
                             Try
                                 'work out a better way of dealing with an error message to the user
                                 'with regards to opening say a config file with bad links to XSL files etc
-                                rtxtSend.LoadSTREAM1(fileXML)
+                                rtxtSend.LoadSTREAM1(tg.FileName)
 
                             Catch
                                 AddInfoText(Err.Description, System.DateTime.Now, System.DateTime.Now, CStr(False))
@@ -510,19 +507,19 @@ Partial Public Class frmMain
                             ' be paired by their respected tabs, each tab has it's own xml, xsl, Filename & Filenamexml.
                         ElseIf dc1.ToString.ToUpper = "RECEIVED_TAB_" + i.ToString() + "FILENAMEXML" Then
                             tab_class.FileNameXML = row1.Item(UCase("RECEIVED_TAB_" + i.ToString() + "FILENAMEXML"))
-                        ElseIf dc1.ToString = "RECEIVED_TAB_" + i.ToString + "FileNameXSL" Then
+                        ElseIf dc1.ToString.ToUpper = "RECEIVED_TAB_" + i.ToString + "FILENAMEXSL" Then
                             tab_class.FileNameXSL = row1.Item(UCase("RECEIVED_TAB_" + i.ToString() + "FILENAMEXSL"))
-                        ElseIf dc1.ToString = "RECEIVED_TAB_" + i.ToString + "USEXSL" Then
+                        ElseIf dc1.ToString.ToUpper = "RECEIVED_TAB_" + i.ToString + "USEXSL" Then
                             tab_class.UseXSL = CType(CStr(row1.Item(UCase("RECEIVED_TAB_" + i.ToString() + "USEXSL"))), Boolean)
                             If tab_class.UseXSL = True Then
                                 bStylesheet = True
                                 btnStyleSheetReceived.BackColor = Color.Red
                             End If
 
-                        ElseIf dc1.ToString = "RECEIVED_TAB_" + i.ToString + "FILENAMESEND" Then
+                        ElseIf dc1.ToString.ToUpper = "RECEIVED_TAB_" + i.ToString + "FILENAMESEND" Then
                             tab_class.FileNameSend = row1.Item(UCase("Received_tab_" + i.ToString() + "FILENAMESEND"))
                             'The only thing left is to increment the loop variable. 
-                        ElseIf dc1.ToString = "RECEIVED_TAB_" + i.ToString + "END" Then
+                        ElseIf dc1.ToString.ToUpper = "RECEIVED_TAB_" + i.ToString + "END" Then
                             ' The stylesheet is applied only when UseXSL was true for this
                             ' received tab.
                             If bStylesheet = True Then rtxtSend.XMLEPOTabSet(tab_class)

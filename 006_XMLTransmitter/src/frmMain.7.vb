@@ -496,7 +496,7 @@ Partial Public Class frmMain
 
             For i = 0 To dtOptions.Columns.Count - 1 Step 1
                 ' Only the first options row is copied. An options table with no rows throws here,
-                ' the outer Catch hides the error, and nothing is written.
+                ' the outer Catch hands the error to the caller, and nothing is written.
                 r(dtOptions.Columns(i).ColumnName) = dtOptions.Rows(0).Item(i)
             Next
             tbl.Rows.Add(r)
@@ -507,7 +507,9 @@ Partial Public Class frmMain
             Try
                 ds.WriteXml(fileName)
             Catch
+                ' The failure is shown, and the configuration is not reported as saved.
                 MessageBox.Show(Err.Description, msgboxLORVATRO.dlg.Warning)
+                Exit Sub
             End Try
 
             If info Then
@@ -516,7 +518,7 @@ Partial Public Class frmMain
 
 
         Catch ex As Exception
-
+            Throw
         End Try
 
 
@@ -567,9 +569,15 @@ Partial Public Class frmMain
         If Not (FileName Is Nothing) AndAlso FileName.Length > 0 Then
             OpenConfigurationFileDialogLastPath = System.IO.Path.GetDirectoryName(FileName)
 
-            Dim sr As StreamReader = New StreamReader(FileName)
-            x = sr.ReadToEnd
-            sr.Close()
+            ' A file that cannot be read is reported, and its reader is closed.
+            Try
+                Using sr As StreamReader = New StreamReader(FileName)
+                    x = sr.ReadToEnd
+                End Using
+            Catch
+                MessageBox.Show(Err.Description, msgboxLORVATRO.dlg.Warning)
+                Exit Sub
+            End Try
 
             createBlankPage(True, FileName, x, False, True, System.IO.Path.GetFileName(FileName))
 
@@ -683,7 +691,7 @@ Partial Public Class frmMain
 
 
     Private Sub LORVATROBrowserFileClick(ByVal fileName As String)
-        AddFileToTab()
+        OpenFile(fileName)
     End Sub
 
 
@@ -691,7 +699,7 @@ Partial Public Class frmMain
         ' The editor path comes from the saveTxtXMLeditor option, and the file is passed to it as
         ' the argument.
         Dim p As String = LORVATRO.config.options.returnValue("saveTxtXMLeditor", Var.SharedVariables.WorkingDirectory)
-        Process.Start(p, fileName)
+        Process.Start(p, """" & fileName & """")
     End Sub
 
 
@@ -713,6 +721,7 @@ Partial Public Class frmMain
             s += "--------"
 
         End Try
+        xmlr.Close()
 
         Return s
     End Function

@@ -54,6 +54,8 @@ Partial Public Class frmMain
                             NewFileName = "Request_" & Guid.NewGuid.ToString
                             NewFileName = "XML\" & LogDirectory & "\" & NewFileName & ".xml"
                             NewFileName = Var.SharedVariables.WorkingDirectory & NewFileName
+                            ' A Nothing Tag left tagCls Nothing; the tab gets a new one.
+                            If tagCls Is Nothing Then tagCls = New TagControlClass()
                             tabControlSend.TabPages(i).Tag = tagCls
                             FileName = NewFileName
                         End If
@@ -138,10 +140,9 @@ Partial Public Class frmMain
         DestinationData = Nothing
         Dim intCount As Integer
         For intCount = 0 To Chars.Length - 1
-            ' A NUL character has hash code 0 and is dropped here. DestinationData starts as
-            ' Nothing, so empty input, or input where no character is kept, returns Nothing rather
-            ' than an empty string.
-            If Chars(intCount).GetHashCode > 0 Then
+            ' A NUL character is dropped here. DestinationData starts as Nothing, so empty input,
+            ' or input where no character is kept, returns Nothing rather than an empty string.
+            If AscW(Chars(intCount)) > 0 Then
                 DestinationData = DestinationData & Chars(intCount)
             End If
         Next intCount
@@ -235,8 +236,8 @@ Partial Public Class frmMain
             End Try
             '16.9
             TabText = TabText.Replace(vbCr, "")
-            TabText = TabText.Replace(vbCr, "")
-            TabText = TabText.Replace(vbCr, "")
+            TabText = TabText.Replace(vbLf, "")
+            TabText = TabText.Replace(vbTab, "")
             TabText = TabText.Replace(vbCr, "")
         Else
             TabText = NameTab

@@ -507,13 +507,13 @@ Partial Public Class frmMain
         Mode = eMode.HTTP_POST_GET
         If myProtocol <> "" Then
             txtURL.Caption = txtURL.Caption.Replace(myProtocol, "http")
-            If myPort <> "" AndAlso Convert.ToInt16(myPort) < 80 Then txtURL.Caption = txtURL.Caption.Replace(":" & myPort, ":80")
+            If myPort <> "" AndAlso Convert.ToInt32(myPort) < 80 Then txtURL.Caption = txtURL.Caption.Replace(":" & myPort, ":80")
         End If
 
         Mode = eMode.SOAP
         If myProtocol <> "" Then
             txtURL.Caption = txtURL.Caption.Replace(myProtocol, "http")
-            If myPort <> "" AndAlso Convert.ToInt16(myPort) < 80 Then txtURL.Caption = txtURL.Caption.Replace(":" & myPort, ":80")
+            If myPort <> "" AndAlso Convert.ToInt32(myPort) < 80 Then txtURL.Caption = txtURL.Caption.Replace(":" & myPort, ":80")
         End If
 
         If Mode = eMode.FTP Then

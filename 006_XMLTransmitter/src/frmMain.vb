@@ -124,7 +124,7 @@ Partial Public Class frmMain
         Try
             OpenPrograms()
         Catch ex As Exception
-
+            AddInfoText(Err.Description, Now, Now, "Alert")
         End Try
         ' Without a given ConfigFile, the last session's archive is restored if present. SendFile
         ' is opened only when a ConfigFile was given.

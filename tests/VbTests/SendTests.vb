@@ -46,6 +46,22 @@ Public Class SendTests
     End Sub
 
     <Fact>
+    Public Sub FtpResultsReachTheForm()
+        NewWorkingDirectory()
+        Using f = Start()
+            Dim got As New List(Of String)
+            Dim done As EPOXMLProtocolModuleSSL.CallBackProtocol = Sub(text, n, charSet, r, h, name, start, newTab, http) got.Add(text)
+            ' A malformed address for a listing, and an upload no server takes: each result reaches the form.
+            Dim listing As New XMLTransmitter.ProtocolThread(f, "", "", "ftp://", 1, False, Nothing, New ArrayList, Now, True, "", EPOXMLProtocolModuleSSL.eMethod.eGET, True, Nothing, Nothing, done)
+            listing.BeginProcessingGETftp()
+            Dim upload As New XMLTransmitter.ProtocolThread(f, "", "", "ftp://127.0.0.1:1/a.xml", 1, False, Nothing, New ArrayList, Now, True, "<a/>", EPOXMLProtocolModuleSSL.eMethod.ePOST, True, Nothing, Nothing, done)
+            upload.BeginProcessingPOSTftp()
+            Assert.True(Pump(Function() got.Count = 2))
+            Assert.Contains("URI", got(0))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PostAllSendsEveryRequestTab()
         NewWorkingDirectory()
         Using s As New Service(AddressOf Answer), f = Start()

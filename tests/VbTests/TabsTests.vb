@@ -53,18 +53,24 @@ Public Class TabsTests
         End Using
     End Sub
 
+    ' A configuration named name in wd, with the request tabs order.xml and invoice.xml.
+    Private Shared Function TwoTabs(ByVal wd As String, ByVal name As String) As String
+        File.WriteAllText(wd & "order.xml", "<order/>")
+        File.WriteAllText(wd & "invoice.xml", "<invoice/>")
+        File.WriteAllText(wd & name, "<Store><Configuration><Login>u</Login><Password></Password>" &
+            "<URL>http://127.0.0.1:1/orders</URL><Timeout>5</Timeout><Port>1</Port><Mode>0</Mode>" &
+            "<tab_1>*AppDIR*order.xml</tab_1><tab_2>*AppDIR*invoice.xml</tab_2></Configuration></Store>")
+        Return wd & name
+    End Function
+
     <Fact>
     Public Sub ClosingTabsBringsBackThePreviousTabsSettings()
         Dim wd = NewWorkingDirectory()
-        File.WriteAllText(wd & "order.xml", "<order/>")
-        File.WriteAllText(wd & "invoice.xml", "<invoice/>")
-        File.WriteAllText(wd & "config_orders.xml", "<Store><Configuration><Login>u</Login><Password></Password>" &
-            "<URL>http://127.0.0.1:1/orders</URL><Timeout>5</Timeout><Port>1</Port><Mode>0</Mode>" &
-            "<tab_1>*AppDIR*order.xml</tab_1><tab_2>*AppDIR*invoice.xml</tab_2></Configuration></Store>")
+        Dim config = TwoTabs(wd, "config_orders.xml")
         Using f = Start()
             Run(f, "btnBlankLeft_myClick")
             Run(f, "btnBlankLeft_myClick")
-            Run(f, "OpenConfigurationToolStripMenuItem_Click", Choose(wd & "config_orders.xml"))
+            Run(f, "OpenConfigurationToolStripMenuItem_Click", Choose(config))
             Assert.Equal({"order", "invoice"}, Tabs(f.tabControlSend))
             f.txtURL.Text = "http://127.0.0.1:1/other"
             f.tabControlSend.SelectedIndex = 2
@@ -75,6 +81,20 @@ Public Class TabsTests
             Run(f, "ClientSideToolStripMenuItem_Click")
             Assert.Equal(1, f.tabControlSend.TabCount)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub HeaderEditSavesTheOpenedConfigurationFromAnyTab()
+        Dim wd = NewWorkingDirectory()
+        Dim config = TwoTabs(wd, "orders.xml")
+        Using f = Start()
+            Run(f, "OpenConfigurationToolStripMenuItem_Click", Choose(config))
+            Assert.Equal(config, f.txtConfigurationFile.Text)
+            f.tabControlSend.SelectedIndex = 2
+            Run(f, "rtxtSendHttpHeader_CurrentCellChanged")
+        End Using
+        Assert.Equal("<order/>", File.ReadAllText(wd & "order.xml"))
+        Assert.Contains("invoice.xml</tab_2>", File.ReadAllText(config))
     End Sub
 
     <Theory>
@@ -91,6 +111,9 @@ Public Class TabsTests
             f.txtURL.Text = "http://127.0.0.1:1/saved"
             f.txtUsername.Text = "saver"
             CType(f.rtxtSendHttpHeader.DataSource, ArrayList).Add(New EPOXMLProtocolModuleSSL.HTTPheaders With {.Name = "SOAPAction", .Value = "urn:save"})
+            File.WriteAllText(wd & "answer.xsl", "<xsl:stylesheet version=""1.0"" xmlns:xsl=""http://www.w3.org/1999/XSL/Transform""/>")
+            f.tabControlReceived.SelectedTab.Controls.Find("txtXSLT", True)(0).Text = wd & "answer.xsl"
+            Run(f, "EpObutton1_myClick")
             Run(f, "btnSaveConfig_Click", Choose(config))
         End Using
         NewWorkingDirectory()
@@ -102,6 +125,10 @@ Public Class TabsTests
             Assert.Equal({"order"}, Tabs(f.tabControlSend))
             Assert.Equal("<order/>", Editor(f.tabControlSend.TabPages(1)).Text)
             Assert.Equal("<answer/>", Editor(f.tabControlReceived.TabPages(1)).Text)
+            ' The response's stylesheet comes back with it.
+            Dim response = f.tabControlReceived.TabPages(1).Controls.OfType(Of LORVATRO.UI.EPOrichtextBoxXML2)().First()
+            Assert.True(response.XSLT)
+            Assert.EndsWith("answer.xsl", response.Controls.Find("txtXSLT", True)(0).Text)
         End Using
     End Sub
 
@@ -119,10 +146,18 @@ Public Class TabsTests
             Run(f, "btnSaveAS_myClick", Choose(wd & "first.xml"))
             Run(f, "btnSaveConfig_Click", Choose(config))
         End Using
-        NewWorkingDirectory()
+        Dim other = NewWorkingDirectory()
         Using f = Start()
             Run(f, "OpenConfigurationToolStripMenuItem_Click", Choose(config))
             Assert.Equal({"<second/>", "<first/>"}, f.tabControlSend.TabPages.Cast(Of TabPage)().Skip(1).Select(Function(t) Editor(t).Text))
+            ' Options that cannot be read: the program says the configuration was not stored.
+            File.WriteAllText(other & "config\options.xml", "<options>")
+            Dim said = 0
+            Run(f, "btnSaveConfig_Click", Sub(d)
+                                              If d.GetType().Name.Contains("MessageBox") Then said += 1
+                                              Choose(other & "again.xml")(d)
+                                          End Sub)
+            Assert.Equal(1, said)
         End Using
     End Sub
 

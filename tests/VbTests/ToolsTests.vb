@@ -195,6 +195,20 @@ Public Class ToolsTests
     End Sub
 
     <Fact>
+    Public Sub LastVersionCheckThatFailsSaysSo()
+        NewWorkingDirectory()
+        Dim said As New List(Of String)
+        ' The vendor's address does not answer here, so no build can be read.
+        Using f As New XMLTransmitter.frmAboutLastVersion(1)
+            Run(f, "frmAboutNewVersion_Load", Sub(d)
+                                                  said.Add(String.Join("|", d.GetType().GetFields(BindingFlags.NonPublic Or BindingFlags.Instance).Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) x.GetValue(d))))
+                                                  d.DialogResult = DialogResult.OK
+                                              End Sub)
+        End Using
+        Assert.Contains("could not be read", Assert.Single(said))
+    End Sub
+
+    <Fact>
     Public Sub AboutShowsVersionHomePageAndEmail()
         NewWorkingDirectory()
         Dim texts As String = Nothing

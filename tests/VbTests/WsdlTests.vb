@@ -71,6 +71,15 @@ Public Class WsdlTests
             Assert.Contains("name=""OrderId"" type=""s:int""", w)
             Assert.Contains("name=""Status"" type=""s:string""", w)
             Assert.Contains("location=""" & s.Url, w)
+            ' An empty address is no URL: the program says so and the cursor comes back.
+            f.txtURL.Text = ""
+            Dim said = 0
+            Run(f, "EpObutton3_myClick", Sub(d)
+                                             said += 1
+                                             d.DialogResult = DialogResult.OK
+                                         End Sub)
+            Assert.Equal(1, said)
+            Assert.Equal(Cursors.Arrow, f.Cursor)
         End Using
     End Sub
 
@@ -134,11 +143,18 @@ Public Class WsdlTests
     <Fact>
     Public Sub CreateWsdlAndXsdFromExcFileInResponseTab()
         NewWorkingDirectory()
-        Using s As New Service(Function(c, b) Exc), f = Start()
+        Dim bad = Exc.Replace("<EPOFMIF_REQUEST><soap:Envelope><soap:Body><OrderId>1</OrderId></soap:Body></soap:Envelope></EPOFMIF_REQUEST>", "<EPOFMIF_REQUEST>no envelope</EPOFMIF_REQUEST>")
+        Using s As New Service(Function(c, b) If(c.Request.RawUrl.Contains("bad"), bad, Exc)), f = Start()
             GetInto(f, s.Url & "exc.xml")
             Run(f, "ToolStripMenuItem4_Click_1")
             Assert.Contains("name=""Status""", Tab(f.tabControlReceived, "GetOrder.xsd"))
             Assert.Contains("schemaLocation=""GetOrder.xsd""", Tab(f.tabControlReceived, "GetOrder.wsdl"))
+            ' A request part that is no SOAP message: its error page, and the creation stops there.
+            GetInto(f, s.Url & "bad.xml")
+            Dim counts = {f.tabControlSend.TabCount, f.tabControlReceived.TabCount + 1}
+            Run(f, "ToolStripMenuItem4_Click_1")
+            Assert.Contains("LORVATRO IF request error", Tab(f.tabControlReceived, "Error"))
+            Assert.Equal(counts, {f.tabControlSend.TabCount, f.tabControlReceived.TabCount})
         End Using
     End Sub
 
