@@ -59,8 +59,17 @@ Partial Public Class frmMain
 
 			'find request
 			subRequest = telreDor.FindSubQueryEPOFM(Content, hasOperationName, "EPOFMIF_REQUEST", OperationName, OperationNamespace)
+			' A request or response part that cannot be read shows its error, and the creation stops.
+			If hasOperationName = False Then
+				createBlankPage(False, "", subRequest, False, True, "Error")
+				Exit Sub
+			End If
 			'find response
 			subResponse = telreDor.FindSubQueryEPOFM(Content, hasOperationName, "EPOFMIF_RESPONSE", OperationName, OperationNamespace)
+			If hasOperationName = False Then
+				createBlankPage(False, "", subResponse, False, True, "Error")
+				Exit Sub
+			End If
 
 			Me.AddInfoText("Creation WSDL: request and response created", Now, Now, "true")
 			'clear blank spaces in the request and response

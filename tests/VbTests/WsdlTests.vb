@@ -14,6 +14,14 @@ Public Class WsdlTests
         "<EPOFMIF_REQUEST><soap:Envelope><soap:Body><OrderId>1</OrderId></soap:Body></soap:Envelope></EPOFMIF_REQUEST>" &
         "<EPOFMIF_RESPONSE><soap:Envelope><soap:Body><Status>OPEN</Status></soap:Body></soap:Envelope></EPOFMIF_RESPONSE></exc:GetOrderResponse></soap:Body></soap:Envelope>"
 
+    ' An EXC interface file whose request part is no SOAP message.
+    Private Shared ReadOnly BadExc As String = Exc.Replace("<EPOFMIF_REQUEST><soap:Envelope><soap:Body><OrderId>1</OrderId></soap:Body></soap:Envelope></EPOFMIF_REQUEST>", "<EPOFMIF_REQUEST>no envelope</EPOFMIF_REQUEST>")
+
+    ' The service answers bad.xml with BadExc and any other file with Exc.
+    Private Shared Function ExcFiles(ByVal c As Net.HttpListenerContext, ByVal body As String) As String
+        Return If(c.Request.RawUrl.Contains("bad"), BadExc, Exc)
+    End Function
+
     Private Const Wsdl = "<definitions xmlns=""http://schemas.xmlsoap.org/wsdl/"" xmlns:soap=""http://schemas.xmlsoap.org/wsdl/soap/"" xmlns:s=""http://www.w3.org/2001/XMLSchema"" xmlns:tns=""urn:o"">" &
         "<types><s:schema targetNamespace=""urn:o""><s:element name=""GetOrder""><s:complexType><s:sequence><s:element name=""OrderId"" type=""s:string""/></s:sequence></s:complexType></s:element></s:schema></types>" &
         "<message name=""In""><part name=""p"" element=""tns:GetOrder""/></message><portType name=""P""><operation name=""GetOrder""><input message=""tns:In""/></operation></portType>" &
@@ -129,7 +137,7 @@ Public Class WsdlTests
     <Fact>
     Public Sub CreateWsdlFromConnectorByGet()
         NewWorkingDirectory()
-        Using s As New Service(Function(c, b) Exc), f = Start()
+        Using s As New Service(AddressOf ExcFiles), f = Start()
             f.txtURL.Text = s.Url & "exc.xml"
             Run(f, "ToolStripMenuItemCreateWSDLfromEXC_Click")
             Assert.StartsWith("GET /exc.xml", s.Requests.Single())
@@ -137,14 +145,19 @@ Public Class WsdlTests
             Assert.Contains("<soap:address location=""http://127.0.0.1:1/orders""", Tab(f.tabControlReceived, "GetOrder.wsdl"))
             Assert.Equal("http://127.0.0.1:1/orders", f.txtURL.Text)
             Assert.Contains("SOAPACTION=GetOrder", Headers(f))
+            ' A request part that is no SOAP message: its error page, and the creation stops there.
+            f.txtURL.Text = s.Url & "bad.xml"
+            Dim counts = {f.tabControlSend.TabCount, f.tabControlReceived.TabCount + 1}
+            Run(f, "ToolStripMenuItemCreateWSDLfromEXC_Click")
+            Assert.Contains("FindOperationNameEPOFM:", Tab(f.tabControlReceived, "Error"))
+            Assert.Equal(counts, {f.tabControlSend.TabCount, f.tabControlReceived.TabCount})
         End Using
     End Sub
 
     <Fact>
     Public Sub CreateWsdlAndXsdFromExcFileInResponseTab()
         NewWorkingDirectory()
-        Dim bad = Exc.Replace("<EPOFMIF_REQUEST><soap:Envelope><soap:Body><OrderId>1</OrderId></soap:Body></soap:Envelope></EPOFMIF_REQUEST>", "<EPOFMIF_REQUEST>no envelope</EPOFMIF_REQUEST>")
-        Using s As New Service(Function(c, b) If(c.Request.RawUrl.Contains("bad"), bad, Exc)), f = Start()
+        Using s As New Service(AddressOf ExcFiles), f = Start()
             GetInto(f, s.Url & "exc.xml")
             Run(f, "ToolStripMenuItem4_Click_1")
             Assert.Contains("name=""Status""", Tab(f.tabControlReceived, "GetOrder.xsd"))
