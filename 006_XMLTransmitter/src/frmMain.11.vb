@@ -677,16 +677,24 @@ Partial Public Class frmMain
 	Private Sub btnValidateXMLRequest_myClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnValidateXMLRequest.myClick
 		Dim rtx As LORVATRO.UI.EPOrichtextBoxXML2
 		' The first control of the selected tab must be an EPOrichtextBoxXML2, otherwise the cast
-		' fails.
-		rtx = tabControlSend.TabPages(Me.tabControlSend.SelectedIndex).Controls(0)
-		rtx.ValidateXML()
+		' fails and the error is logged.
+		Try
+			rtx = tabControlSend.TabPages(Me.tabControlSend.SelectedIndex).Controls(0)
+			rtx.ValidateXML()
+		Catch
+			AddInfoText(Err.Description, Now, Now, "Alert")
+		End Try
 
 	End Sub
 
 	Private Sub btnValidateXMLResponse_myClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnValidateXMLResponse.myClick
 		Dim rtx As LORVATRO.UI.EPOrichtextBoxXML2
-		rtx = tabControlReceived.TabPages(Me.tabControlReceived.SelectedIndex).Controls(0)
-		rtx.ValidateXML()
+		Try
+			rtx = tabControlReceived.TabPages(Me.tabControlReceived.SelectedIndex).Controls(0)
+			rtx.ValidateXML()
+		Catch
+			AddInfoText(Err.Description, Now, Now, "Alert")
+		End Try
 	End Sub
 
 
