@@ -28,8 +28,6 @@ namespace EPOXML
             // Convert.ToInt32 throws OverflowException for files over 2 GB; an empty file yields
             // an empty array and an empty Base64 string.
             byte[] textBytes = binaryReader.ReadBytes(System.Convert.ToInt32(FileSai));
-            // Closed here on success; on an exception the using declarations close them.
-            binaryReader.Close(); fileStream.Close();
             string base64String = System.Convert.ToBase64String(textBytes);
             return base64String;
         }

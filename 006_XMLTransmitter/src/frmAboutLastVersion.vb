@@ -39,7 +39,6 @@ Public Class frmAboutLastVersion
             ' reply or a non-numeric tail throws: the check failed, and the user is told so.
             ubuild = strData.Substring(strData.IndexOf("build") + 6)
         Catch ex As Exception
-            ubuild = 0
             lblDownload.Enabled = False
             LORVATRO.UI.MessageBox.Show("The latest version could not be read.", LORVATRO.UI.msgboxLORVATRO.dlg.Warning)
             Exit Sub
