@@ -18,10 +18,10 @@ namespace LORVATRO.UI
         private ContextMenuStrip ContextMenuStrip1, ContextMenuStrip2;
         private ToolStripMenuItem FormatXMLToolStripMenuItem, CheckXML, ToolStripMenuItem5, toolSave, toolSaveAs, ToolStripMenuItem10,
             HTMLUnicodeEncodingToolStripMenuItem, HTMLUnicodecharEncodingToolStripMenuItem, HTMLUnicodeEncodingToolStripMenuItemAll,
-            FindToolStripMenuItem, mnuItemTransformation, FontToolStripMenuItem, TimesNewRomanToolStripMenuItem, ArialToolStripMenuItem,
-            MicrosotfSansSerifToolStripMenuItem, TahomaToolStripMenuItem, TimesNewRomanToolStripMenuItem1, VerdanaToolStripMenuItem,
+            FindToolStripMenuItem, mnuItemTransformation, FontToolStripMenuItem, ArialToolStripMenuItem, CourierNewToolStripMenuItem,
+            MicrosoftSansSerifToolStripMenuItem, TahomaToolStripMenuItem, TimesNewRomanToolStripMenuItem, VerdanaToolStripMenuItem,
             SizeToolStripMenuItem, ToolStripMenuItem14, ToolStripMenuItem15, ToolStripMenuItem16, ToolStripMenuItem17, ToolStripMenuItem18,
-            ToolStripMenuItem19, ToolStripMenuItem20, ToolStripMenuItem21, BoldToolStripMenuItem, IndexToolStripMenuItem, ColorToolStripMenuItem,
+            ToolStripMenuItem19, ToolStripMenuItem20, ToolStripMenuItem21, BoldToolStripMenuItem, ItalicToolStripMenuItem, ColorToolStripMenuItem,
             RedToolStripMenuItem, GreenToolStripMenuItem, BlueToolStripMenuItem, BlackToolStripMenuItem, OpenXMLEditorToolStripMenuItem,
             ClearValuesFromElementsToolStripMenuItem, ToolStripMenuItem2, ToolStripMenuItemValidateXML, ToolStripMenuItem3, ToolStripMenuItem7,
             ToolStripMenuItem8, ToolStripMenuItem9, ToolStripMenuItem11;
@@ -94,13 +94,13 @@ namespace LORVATRO.UI
             FindToolStripMenuItem.Click += delegate { Find(); };
             mnuItemTransformation.Click += delegate { XSLT = !XSLT; };
             foreach (ToolStripItem item in FontToolStripMenuItem.DropDownItems)
-                item.Click += (s, e) => SetFont(new Font(((ToolStripItem)s).Text, rtx.Font.Size, rtx.Font.Style));
+                item.Click += (s, e) => SetFont(new Font(item.Text, rtx.Font.Size, rtx.Font.Style));
             foreach (ToolStripItem item in SizeToolStripMenuItem.DropDownItems)
-                item.Click += (s, e) => SetFont(new Font(rtx.Font.FontFamily, float.Parse(((ToolStripItem)s).Text), rtx.Font.Style));
+                item.Click += (s, e) => SetFont(new Font(rtx.Font.FontFamily, float.Parse(item.Text), rtx.Font.Style));
             BoldToolStripMenuItem.Click += delegate { SetFont(new Font(rtx.Font, rtx.Font.Style ^ FontStyle.Bold)); };
-            IndexToolStripMenuItem.Click += delegate { SetFont(new Font(rtx.Font, rtx.Font.Style ^ FontStyle.Italic)); };
+            ItalicToolStripMenuItem.Click += delegate { SetFont(new Font(rtx.Font, rtx.Font.Style ^ FontStyle.Italic)); };
             foreach (ToolStripItem item in ColorToolStripMenuItem.DropDownItems)
-                item.Click += (s, e) => rtx.ForeColor = Color.FromName(((ToolStripItem)s).Text);
+                item.Click += (s, e) => rtx.ForeColor = Color.FromName(item.Text);
             OpenXMLEditorToolStripMenuItem.Click += delegate { OpenEditor(FileName1, rtx); };
             ToolStripMenuItem11.Click += delegate { OpenEditor(FileName2, rtx2); };
             ClearValuesFromElementsToolStripMenuItem.Click += delegate { rtx.Text = new EPOXML.EPOXML().ClearValueString(rtx.Text); };
