@@ -8,28 +8,24 @@ namespace EPOXML
         public static string ConvertStringToBase64(string inputText)
         {
             byte[] textBytes = System.Text.Encoding.UTF8.GetBytes(inputText);
-            string base64String = System.Convert.ToBase64String(textBytes);
-            return base64String;
+            return System.Convert.ToBase64String(textBytes);
         }
         public static string ConvertBase64toString(string encodedText)
         {
             // Throws FormatException when the input is not valid Base64.
             byte[] textBytes = System.Convert.FromBase64String(encodedText);
-            string inputText = System.Text.Encoding.UTF8.GetString(textBytes);
-            return inputText;
+            return System.Text.Encoding.UTF8.GetString(textBytes);
         }
         public static string LoadBase64File(string FileName)
         {
-            System.IO.FileInfo thisFile = new System.IO.FileInfo(FileName);
-            long FileSai = thisFile.Length;
+            long fileSize = new System.IO.FileInfo(FileName).Length;
             using System.IO.FileStream fileStream = new System.IO.FileStream(FileName,
             System.IO.FileMode.Open, System.IO.FileAccess.Read);
             using System.IO.BinaryReader binaryReader = new System.IO.BinaryReader(fileStream);
             // Convert.ToInt32 throws OverflowException for files over 2 GB; an empty file yields
             // an empty array and an empty Base64 string.
-            byte[] textBytes = binaryReader.ReadBytes(System.Convert.ToInt32(FileSai));
-            string base64String = System.Convert.ToBase64String(textBytes);
-            return base64String;
+            byte[] textBytes = binaryReader.ReadBytes(System.Convert.ToInt32(fileSize));
+            return System.Convert.ToBase64String(textBytes);
         }
         public static bool SaveBase64toFile(string encodedText, string FileName)
         {
