@@ -127,7 +127,7 @@ namespace TelreDor
 					doc2.XmlResolver = null;
 					doc2.LoadXml(output);
 					ClearValues(doc2);
-					output = doc2.InnerXml.ToString();
+					output = doc2.InnerXml;
 				}
 			}
 			catch(Exception exp)
@@ -273,13 +273,13 @@ namespace TelreDor
 		private void FindOperationName()
 		{
 			string	output	= "";
-			XmlDocument doc3 = new XmlDocument();
-			doc3.XmlResolver = null;
-			doc3.LoadXml(this.pRequest);
+			XmlDocument doc = new XmlDocument();
+			doc.XmlResolver = null;
+			doc.LoadXml(this.pRequest);
 
 			try
 			{
-				pOperationName = doc3.ChildNodes[1].ChildNodes[0].ChildNodes[0].LocalName;
+				pOperationName = doc.ChildNodes[1].ChildNodes[0].ChildNodes[0].LocalName;
 			}
 			catch(Exception exp)
 			{
@@ -295,34 +295,34 @@ namespace TelreDor
 
 			try
 			{
-				string mystring = "";
+				string prefix = "";
 				
 				try
 				{
-					mystring				= doc3.ChildNodes[1].ChildNodes[0].ChildNodes[0].Prefix;
+					prefix				= doc.ChildNodes[1].ChildNodes[0].ChildNodes[0].Prefix;
 
 				}
 				catch
 				{
-					mystring				= "";
+					prefix				= "";
 				}
 
-				string attribute_string			= "";
+				string namespaceAttribute			= "";
 				// An unprefixed element takes its namespace from a plain xmlns attribute; a
 				// prefixed one takes it from xmlns:prefix. Declarations made only on ancestors are
 				// not found, and the namespace becomes "".
-				if (mystring != "")
+				if (prefix != "")
 				{
-					attribute_string		= "xmlns:" + mystring;
+					namespaceAttribute		= "xmlns:" + prefix;
 				}
 				else
 				{
-					attribute_string		= "xmlns";
+					namespaceAttribute		= "xmlns";
 				}
 
-				if(doc3.ChildNodes[1].ChildNodes[0].ChildNodes[0].Attributes[attribute_string] != null   )
+				if(doc.ChildNodes[1].ChildNodes[0].ChildNodes[0].Attributes[namespaceAttribute] != null   )
 				{
-					pTargetNamespace			= doc3.ChildNodes[1].ChildNodes[0].ChildNodes[0].Attributes[attribute_string].Value;
+					pTargetNamespace			= doc.ChildNodes[1].ChildNodes[0].ChildNodes[0].Attributes[namespaceAttribute].Value;
 				}
 				else
 				{
@@ -397,23 +397,22 @@ namespace TelreDor
 		{
 			XmlNode				mynode;
 			myWSDLComplexType	mWSDLcomplex;
-			XmlDocument			doc3						= new XmlDocument();
+			XmlDocument			doc						= new XmlDocument();
 			string				ComplexReference			= "";
 			string				output						= "";
 
-			doc3.XmlResolver = null;
-			doc3.LoadXml(SourceMessage);
+			doc.XmlResolver = null;
+			doc.LoadXml(SourceMessage);
 			// Expects document, then the first child as the Body, then the first child as the
 			// operation element; a declaration or a header would shift this path.
-			mynode				= doc3.LastChild.FirstChild.FirstChild;
+			mynode				= doc.LastChild.FirstChild.FirstChild;
 
 			CreateComplexTypesVariables(mynode,ref amyWSDLComplexType);
 
 			string temp = "";
 			for(int i = 0;i <= amyWSDLComplexType.Count - 1;i++)
 			{
-				myWSDLComplexType mysubWSDLcomplex= new myWSDLComplexType();
-				mysubWSDLcomplex				= (myWSDLComplexType)amyWSDLComplexType[i];
+				myWSDLComplexType mysubWSDLcomplex= (myWSDLComplexType)amyWSDLComplexType[i];
 				if(! mysubWSDLcomplex.Created)
 				{
 					temp							= temp + mysubWSDLcomplex.Body;
@@ -445,7 +444,6 @@ namespace TelreDor
 				{
 					try
 					{
-						mWSDLcomplex	= new myWSDLComplexType();
 						mWSDLcomplex	= (myWSDLComplexType)amyWSDLComplexType[ii];
 						if(mWSDLcomplex.Name == mynode.ChildNodes[i].LocalName)
 						{
@@ -521,14 +519,14 @@ namespace TelreDor
 		/// For a request, blanking starts at the operation element below the body. For a response,
 		/// it starts at the body, one level up.
 		/// </summary>
-		public string ReparseXMLtoWSDLPattern(string Input1,bool IsIn)
+		public string ReparseXMLtoWSDLPattern(string Input,bool IsIn)
 		{
 			try
 			{
 				XmlDocument				dom = new XmlDocument();
 				dom.XmlResolver = null;
-				dom.LoadXml(Input1);
-				XmlNode						mynode = null;; 
+				dom.LoadXml(Input);
+				XmlNode						mynode = null; 
 			
 				if (IsIn)
 				{
@@ -576,7 +574,7 @@ namespace TelreDor
 				myNoChildren				= input.ChildNodes.Count;
 				for(int no = 0;no <= myNoChildren - 1;no++)
 				{
-					if(input.ChildNodes[no].NodeType.ToString() != "XmlDeclaration")
+					if(input.ChildNodes[no].NodeType != XmlNodeType.XmlDeclaration)
 					{
 						if(! (input.ChildNodes[no].HasChildNodes && !(input.ChildNodes[no].ChildNodes[0].Name == "#text")))
 						{
@@ -687,7 +685,6 @@ namespace TelreDor
 
 			for(int i=0;i <= amyWSDLComplexType.Count - 1; i++)
 			{
-				cTemp						= new myWSDLComplexType();
 				cTemp						= (myWSDLComplexType)amyWSDLComplexType[i];
 				if(cTemp.Name == cNew.Name)
 				{

@@ -11,7 +11,7 @@ namespace TelreDor
 	public class XSDschema
 	{
 		public string FileNameXSD	{ get; set; }
-		public string XSDContext	{ get; set; }
+		public string XSDContent	{ get; set; }
 	}
 
 	public static class XSDFromWSDL
@@ -57,7 +57,7 @@ namespace TelreDor
 				XSDschema xsd = new XSDschema();
 				string name = URN + (i == 0 ? "" : "_" + i) + ".xsd";
 				xsd.FileNameXSD = Path.Combine(Path.GetTempPath(), name);
-				xsd.XSDContext = "<?xml version=\"1.0\" encoding=\"utf-8\"?>" + schema.OuterXml;
+				xsd.XSDContent = "<?xml version=\"1.0\" encoding=\"utf-8\"?>" + schema.OuterXml;
 				Files.Add(xsd);
 
 				XmlElement import = doc.CreateElement("s", "import", XS);

@@ -52,7 +52,6 @@ namespace TelreDor
 					found					= false;
 					for(int ii = 0;ii <= a.Count - 1;ii++)
 					{
-						tempcomplex							= new myWSDLComplexType();
 						tempcomplex							= (myWSDLComplexType)a[ii];
 						if(tempcomplex.Name == ComplexNode.ChildNodes[i].LocalName)
 						{
@@ -99,8 +98,7 @@ namespace TelreDor
 						found				= false;
 						for(int ii = 0;ii <= a.Count - 1;ii++)
 						{
-							tempcomplex							= new myWSDLComplexType();
-							tempcomplex							= (myWSDLComplexType)a[ii];
+								tempcomplex							= (myWSDLComplexType)a[ii];
 							if(tempcomplex.Name == ComplexNode.ChildNodes[i].Name)
 							{
 								usecomplextype		= true;

@@ -787,7 +787,7 @@ Partial Public Class frmMain
                     For i = 0 To filecontents.Count - 1
                         Dim k As New XSDschema
                         k = CType(filecontents(i), XSDschema)
-                        Dim FileContentXSD_ As String = k.XSDContext
+                        Dim FileContentXSD_ As String = k.XSDContent
                         Dim FileNameXSD_ As String = k.FileNameXSD
 
                         createBlankPage(False, FileNameXSD_, FileContentXSD_, False, True, URNname & ".xsd")

@@ -181,7 +181,7 @@ Partial Public Class frmMain
 						For i As Integer = 0 To aXSD.Count - 1
 							h1 = New TelreDor.XSDschema
 							h1 = aXSD.Item(i)
-							TextXSD = h1.XSDContext
+							TextXSD = h1.XSDContent
 							fileNameXSD = h1.FileNameXSD
 							createBlankPage(False, fileNameXSD, TextXSD, False, Transfer, OperationName & ".xsd")
 						Next
@@ -304,7 +304,7 @@ Partial Public Class frmMain
 					For i As Integer = 0 To aXSD.Count - 1
 						h = New TelreDor.XSDschema
 						h = aXSD.Item(i)
-						TextXSD = h.XSDContext
+						TextXSD = h.XSDContent
 						fileNameXSD = h.FileNameXSD
 						createBlankPage(False, fileNameXSD, TextXSD, False, Transfer, TelreDor.SharedVariables.OperationName & ".xsd")
 					Next

@@ -28,7 +28,7 @@ public class TelreDorTests
 
 		XSDschema xsd = Assert.IsType<XSDschema>(Assert.Single(files));
 		XmlSchemaSet set = new XmlSchemaSet();
-		set.Add(null, XmlReader.Create(new StringReader(xsd.XSDContext)));
+		set.Add(null, XmlReader.Create(new StringReader(xsd.XSDContent)));
 		set.Compile();
 		Assert.NotNull(set.GlobalElements[new XmlQualifiedName("GetOrderResponse", "urn:t")]);
 		Assert.Equal(Path.GetTempPath(), Path.GetDirectoryName(xsd.FileNameXSD) + Path.DirectorySeparatorChar);
