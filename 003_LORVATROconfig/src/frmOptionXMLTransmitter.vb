@@ -97,8 +97,6 @@ Partial Public Class frmOptionXMLTransmitter
     Private Sub LoadOptions()
         ' Get the DataSet
         Dim ds As DataSet = options.GetTable(Var.SharedVariables.WorkingDirectory)
-        ' Use the table
-        Dim optionsTable As DataTable = ds.Tables(0)
         Dim obj As Object
         Dim TabPage As TabPage
         Dim row As DataRow = ds.Tables(0).Rows(0)
@@ -173,8 +171,6 @@ Partial Public Class frmOptionXMLTransmitter
 
             Next
         Next
-
-        optionsTable = Nothing
 
     End Sub
 
@@ -341,17 +337,17 @@ Partial Public Class frmOptionXMLTransmitter
     End Sub
 
     Private Sub btnFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim btncl As New OpenFileDialog()
-        btncl.CheckFileExists = True
-        btncl.CheckPathExists = True
-        btncl.AddExtension = True
-        btncl.DefaultExt = "*.exe"
-        btncl.Filter = "*.exe | *.exe"
-        If btncl.ShowDialog() <> DialogResult.OK Then Exit Sub
-        If Not File.Exists(btncl.FileName) Then
+        Dim dlg As New OpenFileDialog()
+        dlg.CheckFileExists = True
+        dlg.CheckPathExists = True
+        dlg.AddExtension = True
+        dlg.DefaultExt = "*.exe"
+        dlg.Filter = "*.exe | *.exe"
+        If dlg.ShowDialog() <> DialogResult.OK Then Exit Sub
+        If Not File.Exists(dlg.FileName) Then
             Dim msg As New msgboxLORVATRO(msgboxLORVATRO.dlg.OK, "Wrong load file name.", Var.SharedVariables.ApplicationName, "", "")
         Else
-            saveTxtXMLeditor.Text = btncl.FileName
+            saveTxtXMLeditor.Text = dlg.FileName
         End If
     End Sub
 

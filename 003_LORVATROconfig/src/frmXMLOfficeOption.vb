@@ -112,7 +112,6 @@ Public Class frmXMLOfficeOption
         Try
             Dim ds As DataSet = LORVATRO.config.options.GetTable(pFile & "config\options.xml")
             If ds Is Nothing Then Exit Sub
-            Dim dt As DataTable = ds.Tables(0)
             Dim dr As DataRow = ds.Tables(0).Rows(0)
             For Each cc As Object In Me.Controls
                 ' Only controls whose name starts with "save" are loaded. A missing column throws,
@@ -149,7 +148,6 @@ Public Class frmXMLOfficeOption
                     End If
                 End If
             Next
-            dt = Nothing
         Catch ex As Exception
         End Try
     End Sub
