@@ -64,11 +64,11 @@ Public Class ProtocolThread
         ' after the form closes.
         System.Threading.Thread.CurrentThread.IsBackground = True
         Dim HttpMethod As String
-        Dim errstring As Boolean
+        Dim ok As Boolean
 
         Dim HTTP1 As New HTTP
         ' Same one-character prefix strip as on the form, e.g. ePUT gives "PUT".
-        HttpMethod = CType(pMethod, eMethod).ToString.Substring(1)
+        HttpMethod = pMethod.ToString.Substring(1)
 
         Dim dlgUser As String = LORVATRO.config.options.returnValue("savetxtproxyUser", LORVATRO.Var.SharedVariables.WorkingDirectory)
         Dim _saveChboxUseFireWall As Boolean
@@ -89,10 +89,10 @@ Public Class ProtocolThread
         ' PUT uploads the file named by pFileName, while every other method sends pData as the
         ' body.
         If Not pMethod = eMethod.ePUT Then
-            RespXML = HTTP1.SendData(pUrl, pUserName, pPassword, pTimeOut, aLORVATRO_R, HttpMethod, pLORVATRO_H, pData, errstring, pCertificateFile, pIsText, _saveChboxUseFireWall, dlgHost, dlgUser, dlgPass, socketDialog, HttpStatusCode)
+            RespXML = HTTP1.SendData(pUrl, pUserName, pPassword, pTimeOut, aLORVATRO_R, HttpMethod, pLORVATRO_H, pData, ok, pCertificateFile, pIsText, _saveChboxUseFireWall, dlgHost, dlgUser, dlgPass, socketDialog, HttpStatusCode)
             nChar = RespXML.Length
         Else
-            RespXML = HTTP1.SendFile(pUrl, pUserName, pPassword, pTimeOut, aLORVATRO_R, HttpMethod, pLORVATRO_H, pFileName, errstring, pCertificateFile, _saveChboxUseFireWall, dlgHost, dlgUser, dlgPass)
+            RespXML = HTTP1.SendFile(pUrl, pUserName, pPassword, pTimeOut, aLORVATRO_R, HttpMethod, pLORVATRO_H, pFileName, ok, pCertificateFile, _saveChboxUseFireWall, dlgHost, dlgUser, dlgPass)
             nChar = RespXML.Length
         End If
         ' BeginInvoke runs the callback on m_sender's UI thread, so m_sender must already have a
@@ -107,9 +107,9 @@ Public Class ProtocolThread
         Dim Htt As EPOXMLProtocolModuleSSL.HTTPheaders
         Dim HTTP1 As New HTTP
         Dim HttpMethod As String
-        Dim errstring As Boolean
+        Dim ok As Boolean
 
-        HttpMethod = CType(pMethod, eMethod).ToString.Substring(1)
+        HttpMethod = pMethod.ToString.Substring(1)
 
         Dim dlgUser As String = LORVATRO.config.options.returnValue("savetxtproxyUser", LORVATRO.Var.SharedVariables.WorkingDirectory)
         Dim _saveChboxUseFireWall As Boolean
@@ -123,7 +123,7 @@ Public Class ProtocolThread
 
         Dim dlgHost As String = LORVATRO.config.options.returnValue("savetxtfireHost", LORVATRO.Var.SharedVariables.WorkingDirectory)
 
-        RespXML = HTTP1.GetData(pUrl, pUserName, pPassword, pTimeOut, aLORVATRO_R, HttpMethod, pLORVATRO_H, errstring, pCertificateFile, _saveChboxUseFireWall, dlgHost, dlgUser, dlgPass)
+        RespXML = HTTP1.GetData(pUrl, pUserName, pPassword, pTimeOut, aLORVATRO_R, HttpMethod, pLORVATRO_H, ok, pCertificateFile, _saveChboxUseFireWall, dlgHost, dlgUser, dlgPass)
         nChar = RespXML.Length
         ' OPTIONS and HEAD return no body, so the response headers are appended as "Name : Value"
         ' lines. nChar is taken before this step and counts only the body.
@@ -148,10 +148,10 @@ Public Class ProtocolThread
         System.Threading.Thread.CurrentThread.IsBackground = True
 
         Dim HttpMethod As String
-        Dim errstring As Boolean
+        Dim ok As Boolean
         Dim HTTP1 As New HTTP
 
-        HttpMethod = CType(pMethod, eMethod).ToString.Substring(1)
+        HttpMethod = pMethod.ToString.Substring(1)
 
         Dim dlgUser As String = LORVATRO.config.options.returnValue("savetxtproxyUser", LORVATRO.Var.SharedVariables.WorkingDirectory)
         Dim _saveChboxUseFireWall As Boolean
@@ -168,7 +168,7 @@ Public Class ProtocolThread
         Dim socketDialog As String = ""
         Dim HttpStatusCode As Integer = 0
 
-        RespXML = HTTP1.SendData(pUrl, pUserName, pPassword, pTimeOut, aLORVATRO_R, HttpMethod, pLORVATRO_H, pData, errstring, pCertificateFile, pIsText, _saveChboxUseFireWall, dlgHost, dlgUser, dlgPass, socketDialog, HttpStatusCode)
+        RespXML = HTTP1.SendData(pUrl, pUserName, pPassword, pTimeOut, aLORVATRO_R, HttpMethod, pLORVATRO_H, pData, ok, pCertificateFile, pIsText, _saveChboxUseFireWall, dlgHost, dlgUser, dlgPass, socketDialog, HttpStatusCode)
         nChar = RespXML.Length
         m_sender.BeginInvoke(CallBackMethod, RespXML, nChar, pCharSet, aLORVATRO_R, Nothing, Thread.CurrentThread.Name, pStartDate, pCreateNEw, socketDialog)
     End Sub
@@ -176,7 +176,7 @@ Public Class ProtocolThread
     Sub BeginProcessingGETftp()
         Dim RespXML As String = ""
         Dim nChar As Integer = 0
-        Dim errstring As Boolean
+        Dim ok As Boolean
         Dim ftpUri As System.Uri
         System.Threading.Thread.CurrentThread.IsBackground = True
         Dim i As Integer
@@ -207,11 +207,11 @@ Public Class ProtocolThread
                 RespXML = RespXML + vbCrLf
             Next
             nChar = RespXML.Length
-            errstring = True
+            ok = True
         Catch
             ' On failure the error text takes the place of the listing and nChar stays 0.
             RespXML = Err.Description
-            errstring = False
+            ok = False
 
         End Try
         m_sender.BeginInvoke(CallBackMethod, RespXML, nChar, pCharSet, aLORVATRO_R, Nothing, Thread.CurrentThread.Name, pStartDate, pCreateNEw, pHttpText)

@@ -192,7 +192,7 @@ Partial Public Class frmMain
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     Private Sub toolCreateWSDLfile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolCreateWSDLfile.Click
-        ToolStripMenuItem15_Click(Nothing, Nothing)
+        ToolStripMenuItemCreateWSDL_Click(Nothing, Nothing)
     End Sub
 
     Private Sub CheckForTheLatestVersionToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -418,7 +418,7 @@ Partial Public Class frmMain
             prBar.Value = 0
 
             Method = eMethod.ePOST
-            MaheHeaders_R_clear()
+            MakeHeaders_R_clear()
 
             If Repeat() Then
 

@@ -320,7 +320,7 @@ Partial Public Class frmMain
 		End Try
 	End Sub
 
-	Private Sub ToolStripMenuItem15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemCreateWSDL.Click
+	Private Sub ToolStripMenuItemCreateWSDL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemCreateWSDL.Click
 		CreateWsdl()
 	End Sub
 
@@ -385,7 +385,7 @@ Partial Public Class frmMain
 		Try
 			Dim subCreate As New TelreDor.CreateWSDL
 			Dim resultCreate As String
-			Dim XMLFromDisk As Boolean = False
+			Dim ok As Boolean = False
 
 			Dim lorvatroHTTP As New EPOXMLProtocolModuleSSL.HTTP
 			RemoveHttpHeaders()
@@ -410,7 +410,7 @@ Partial Public Class frmMain
 			fireHostname = LORVATRO.config.options.returnValue("savetxtfireHost", Var.SharedVariables.WorkingDirectory)
 
 			resultCreate = lorvatroHTTP.GetData(Me.txtURL.Caption, txtUsername.Caption, txtPassword.Caption, Me.numTimeout.Value, _
-			aLORVATRO_R, "GET", aLORVATRO_H, XMLFromDisk, txtCertificate.Caption, _
+			aLORVATRO_R, "GET", aLORVATRO_H, ok, txtCertificate.Caption, _
 			useFirewall, fireHostname, proxyUserPass, firewallUserPass)
 
 			' A SOAP fault is checked first and shown as received. Only a non-fault XML answer

@@ -451,12 +451,12 @@ Partial Public Class frmMain
         ' until GetData returns.
         System.Threading.Thread.CurrentThread.IsBackground = True
         Dim HttpMethod As String
-        Dim errstring As Boolean
+        Dim ok As Boolean
         Dim HTTP1 As New EPOXMLProtocolModuleSSL.HTTP
 
         ' Strips the one-character prefix from the enum name, e.g. ePOST gives "POST"; every
         ' eMethod member has to keep exactly one leading character.
-        HttpMethod = CType(pMethod, eMethod).ToString.Substring(1)
+        HttpMethod = pMethod.ToString.Substring(1)
         If pMethod = eMethod.ePOST Then HttpMethod = "GET"
 
         Dim dlgUser As String = LORVATRO.config.options.returnValue("savetxtproxyUser", LORVATRO.Var.SharedVariables.WorkingDirectory)
@@ -476,7 +476,7 @@ Partial Public Class frmMain
             Cert = txtCertificate.FileName
         End If
 
-        RespXML = HTTP1.GetData(txtURL.Caption, txtUsername.Caption, txtPassword.Caption, CType(numTimeout.Value, Integer), aLORVATRO_R, HttpMethod, aLORVATRO_H, errstring, Cert, _saveChboxUseFireWall, dlgHost, dlgUser, dlgPass)
+        RespXML = HTTP1.GetData(txtURL.Caption, txtUsername.Caption, txtPassword.Caption, CType(numTimeout.Value, Integer), aLORVATRO_R, HttpMethod, aLORVATRO_H, ok, Cert, _saveChboxUseFireWall, dlgHost, dlgUser, dlgPass)
         nChar = RespXML.Length
         Dim empty As String = CreateEPOFMIFWSDLNew(RespXML, True, False)
     End Sub

@@ -251,7 +251,7 @@ Partial Public Class frmMain : Inherits LORVATRO.UI.frmUImain
         aLORVATRO_R.Add(Lorvatro_H(rank))
     End Sub
 
-    Private Sub MaheHeaders_R_clear()
+    Private Sub MakeHeaders_R_clear()
         Try
             aLORVATRO_R.Clear()
             rtxtReceivedHttpHeader.DataSource = Nothing

@@ -491,7 +491,7 @@ Partial Public Class frmMain
         If bStore Then
             SaveRequest()
         End If
-        MaheHeaders_R_clear()
+        MakeHeaders_R_clear()
         ' Other modes only save and clear the response headers, and nothing is sent.
         If Mode = eMode.HTTP_POST_GET Or Mode = eMode.SOAP Then
             StartDate = Now

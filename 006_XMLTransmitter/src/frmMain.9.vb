@@ -28,7 +28,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Function GETmode(ByVal createNewTab As Boolean) As Boolean
 
-        MaheHeaders_R_clear()
+        MakeHeaders_R_clear()
 
         Transfer = eTransfer.DOWNLOAD
 
