@@ -5,10 +5,10 @@ Imports System.Windows.Forms
 Imports LORVATRO.Var
 Imports Xunit
 
-' Jobs A1-A9 and I1-I2: sending requests, seeing responses, the log.
+' Sending requests, seeing responses, the log.
 Public Class SendTests
 
-    ' A request tab as B1 opens it from a file.
+    ' A request tab as File > Add XML file opens it.
     Private Shared Sub Open(ByVal f As XMLTransmitter.frmMain, ByVal name As String, ByVal xml As String)
         File.WriteAllText(SharedVariables.WorkingDirectory & name, xml)
         f.GetType().GetMethod("OpenFile", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {SharedVariables.WorkingDirectory & name, False})
@@ -128,7 +128,7 @@ Public Class SendTests
     <Fact>
     Public Sub ResponseOpensInTheChosenProgram()
         Dim wd = NewWorkingDirectory()
-        ' The chosen program (an options entry, G3) moves the response file it is given into the working folder.
+        ' The chosen program (an options entry) moves the response file it is given into the working folder.
         File.WriteAllText(wd & "open.sh", "#!/bin/sh" & vbLf & "mv ""$1"" " & wd & "opened.txt" & vbLf)
         Process.Start("chmod", "+x " & wd & "open.sh").WaitForExit()
         LORVATRO.config.options.saveValue("ListBoxexternalPrograms0", wd & "open.sh", wd)

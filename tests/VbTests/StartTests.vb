@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports LORVATRO.Var
 Imports Xunit
 
-' Job D1 (start on the saved settings) and D3 (start with a configuration file).
+' The start on the saved settings, and the start with a configuration file.
 Public Class StartTests
 
     <Fact>

@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports LORVATRO.Var
 Imports Xunit
 
-' Jobs B1, B3, B5, B6, B8, B10 (request tabs), C1 and C2 (configurations), D5 and D2 (exit, next start).
+' Request tabs, configurations, exit and the next start.
 Public Class TabsTests
 
     ' The file dialog gets the file and its Open or Save button is clicked; a message box is closed.

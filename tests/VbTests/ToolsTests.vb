@@ -10,7 +10,7 @@ Imports LORVATRO.UI
 Imports LORVATRO.Var
 Imports Xunit
 
-' Jobs F1-F3 (XML tools), G1-G4 (options and view), H1 and H8 (help).
+' XML tools, options and view, help.
 Public Class ToolsTests
 
     ' A blank request tab and a blank response tab holding xml, as the two "Add blank page" icons open them.

@@ -5,7 +5,7 @@ Imports System.Windows.Forms
 Imports LORVATRO.Var
 Imports Xunit
 
-' Jobs E1-E8: WSDL and XSD from requests, responses, WSDL files and the XML connector's EXC interface file.
+' WSDL and XSD from requests, responses, WSDL files and the XML connector's EXC interface file.
 Public Class WsdlTests
     Implements IDisposable
 
@@ -50,7 +50,7 @@ Public Class WsdlTests
                End Sub
     End Function
 
-    ' A test that sets Shareware False to reach E1-E3 leaves it True again.
+    ' A test that sets Shareware False to reach Create and Import WSDL leaves it True again.
     Public Sub Dispose() Implements IDisposable.Dispose
         SharedVariables.Shareware = True
     End Sub
