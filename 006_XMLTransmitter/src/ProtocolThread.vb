@@ -59,7 +59,6 @@ Public Class ProtocolThread
     Sub BeginProcessingPOST()
         Dim RespXML As String = ""
         Dim nChar As Integer = 0
-        Dim myWebProxy As WebProxy = Nothing
         ' Makes this a background thread so a pending request does not keep the process alive
         ' after the form closes.
         System.Threading.Thread.CurrentThread.IsBackground = True
@@ -104,7 +103,7 @@ Public Class ProtocolThread
         Dim RespXML As String = ""
         Dim nChar As Integer = 0
         System.Threading.Thread.CurrentThread.IsBackground = True
-        Dim Htt As EPOXMLProtocolModuleSSL.HTTPheaders
+        Dim header As EPOXMLProtocolModuleSSL.HTTPheaders
         Dim HTTP1 As New HTTP
         Dim HttpMethod As String
         Dim ok As Boolean
@@ -129,10 +128,8 @@ Public Class ProtocolThread
         ' lines. nChar is taken before this step and counts only the body.
         If pMethod = eMethod.eOPTIONS Or pMethod = eMethod.eHEAD Then
             For c As Integer = 0 To aLORVATRO_R.Count - 1
-                Htt = New EPOXMLProtocolModuleSSL.HTTPheaders
-
-                Htt = aLORVATRO_R(c)
-                RespXML = RespXML & Htt.Name & " : " & Htt.Value & vbCrLf
+                header = aLORVATRO_R(c)
+                RespXML = RespXML & header.Name & " : " & header.Value & vbCrLf
             Next
 
         End If
@@ -143,8 +140,6 @@ Public Class ProtocolThread
     Sub BeginProcessingPOSTftp()
         Dim RespXML As String = ""
         Dim nChar As Integer = 0
-        Dim myWebProxy As WebProxy = Nothing
-        Dim ftpuploadRequest As Net.WebRequest = Nothing
         System.Threading.Thread.CurrentThread.IsBackground = True
 
         Dim HttpMethod As String
@@ -185,7 +180,7 @@ Public Class ProtocolThread
             ftpUri = New System.Uri(pUrl)
             Dim path As String = ftpUri.AbsolutePath
 
-            If (Not ftpUri.Segments(ftpUri.Segments.Length - 1).ToString.IndexOf(".") = -1) Then
+            If (Not ftpUri.Segments(ftpUri.Segments.Length - 1).IndexOf(".") = -1) Then
                 path = ""
                 For i = 0 To ftpUri.Segments.Length - 2
                     path = path + ftpUri.Segments(i)
@@ -198,8 +193,8 @@ Public Class ProtocolThread
             End If
             ' The client is built from the host alone, so any port or user info in pUrl does not
             ' reach it.
-            Dim TestFtp As New LORVATRO.XMLProtocolModule.FTPclient("ftp://" + ftpUri.Host, pUserName, pPassword)
-            Dim aItems As List(Of String) = TestFtp.ListDirectory(path)
+            Dim ftp As New LORVATRO.XMLProtocolModule.FTPclient("ftp://" + ftpUri.Host, pUserName, pPassword)
+            Dim aItems As List(Of String) = ftp.ListDirectory(path)
             RespXML = ""
 
             For Each item As String In aItems

@@ -17,33 +17,33 @@ Public Class frmAboutLastVersion
         Dim oHttp As New HTTP
         Dim headervaluesIN As New ArrayList
         Dim headervaluesOUT As New ArrayList
-        Dim useDirectConnection As Boolean
+        Dim useProxy As Boolean
         Dim proxyPassword, proxyUsername, firehost, strData As String
-        Dim ubuild As Integer
+        Dim latestBuild As Integer
         proxyUsername = LORVATRO.config.options.returnValue("savetxtproxyUser", Var.SharedVariables.WorkingDirectory)
         Try
             ' A flag that was never saved reads as "" and means no proxy.
-            useDirectConnection = Convert.ToBoolean(LORVATRO.config.options.returnValue("saveChboxUseFireWall", Var.SharedVariables.WorkingDirectory))
+            useProxy = Convert.ToBoolean(LORVATRO.config.options.returnValue("saveChboxUseFireWall", Var.SharedVariables.WorkingDirectory))
         Catch
-            useDirectConnection = False
+            useProxy = False
         End Try
         proxyPassword = LORVATRO.config.options.returnValue("savetxtproxyPass", Var.SharedVariables.WorkingDirectory)
         firehost = LORVATRO.config.options.returnValue("savetxtfireHost", Var.SharedVariables.WorkingDirectory)
-        strData = oHttp.GetData("http://www.vendor.example/myLastVersion.php", "", "", 10, headervaluesIN, "GET", headervaluesOUT, False, Nothing, useDirectConnection, firehost, proxyUsername, proxyPassword)
+        strData = oHttp.GetData("http://www.vendor.example/myLastVersion.php", "", "", 10, headervaluesIN, "GET", headervaluesOUT, False, Nothing, useProxy, firehost, proxyUsername, proxyPassword)
         ' The raw reply is shown before parsing, so the user sees it even when no build number can
         ' be read.
         txtLastVersion.Text = strData
         Try
             ' Skips "build" plus one separator character. For "Version 2.1 build 345", IndexOf
-            ' gives 12 and the text from 18 is "345", so ubuild is 345. A missing marker, a null
+            ' gives 12 and the text from 18 is "345", so latestBuild is 345. A missing marker, a null
             ' reply or a non-numeric tail throws: the check failed, and the user is told so.
-            ubuild = strData.Substring(strData.IndexOf("build") + 6)
+            latestBuild = strData.Substring(strData.IndexOf("build") + 6)
         Catch ex As Exception
             lblDownload.Enabled = False
             LORVATRO.UI.MessageBox.Show("The latest version could not be read.", LORVATRO.UI.msgboxLORVATRO.dlg.Warning)
             Exit Sub
         End Try
-        If pbuild < ubuild Then
+        If pbuild < latestBuild Then
             lblDownload.Enabled = True
             LORVATRO.UI.MessageBox.Show("There is a new build of the current version.", LORVATRO.UI.msgboxLORVATRO.dlg.OK)
         Else

@@ -16,12 +16,12 @@ Public Class frmAddFavoreties
 
 #End Region
 
-    Private Sub btnOK_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.myClick
+    Private Sub btnOK_myClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.myClick
         Me.Close()
 
     End Sub
 
-    Private Sub btnCancel_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.myClick
+    Private Sub btnCancel_myClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.myClick
         Me.Close()
     End Sub
 
