@@ -123,7 +123,7 @@ Partial Public Class frmMain
         ' A file already open in a tab is not opened twice; the path comparison is an exact,
         ' case-sensitive string match, and tabs without a TagControlClass tag are skipped.
         For i = 0 To Me.tabControlSend.TabCount - 1
-            Dim TagControl As New TagControlClass
+            Dim TagControl As TagControlClass
             TagControl = Me.tabControlSend.TabPages.Item(i).Tag
             If Not TagControl Is Nothing Then
 
@@ -140,9 +140,9 @@ Partial Public Class frmMain
             ' The tab count is read before Add, so with two tabs open the new one is "tab_2"; the
             ' editor below gets "rtxtSend2" from the count after Add minus one.
             tab.Name = "tab_" & Me.tabControlSend.TabPages.Count
-            Dim TabControlClass1 As New TagControlClass
-            TabControlClass1.FileName = fileXML
-            tab.Tag = TabControlClass1
+            Dim tabTag As New TagControlClass
+            tabTag.FileName = fileXML
+            tab.Tag = tabTag
             Caption = IO.Path.GetFileNameWithoutExtension(fileXML)
             ' Long names are cut to 15 characters plus "...", e.g. a 20-character name shows its
             ' first 15 characters.
@@ -435,8 +435,8 @@ Partial Public Class frmMain
     End Function
 
     Private Sub MenuItem22_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem22.Click
-        Dim dig As New LORVATRO.config.frmOptionXMLTransmitter(True)
-        dig.ShowDialog()
+        Dim dlg As New LORVATRO.config.frmOptionXMLTransmitter(True)
+        dlg.ShowDialog()
     End Sub
     Private Sub MenuItem24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem24.Click
         Dim display As New frmAbout2(HomePage, email)
@@ -486,7 +486,7 @@ Partial Public Class frmMain
             Dim browser As New LORVATROBrowser
             LorvatroBrowser2.AppPath = WorkingDirectory
             ' The browser, editor and tab share one background colour.
-            LorvatroBrowser2.BackColor = System.Drawing.Color.FromArgb(CType(203, Byte), CType(219, Byte), CType(234, Byte))
+            LorvatroBrowser2.BackColor = System.Drawing.Color.FromArgb(203, 219, 234)
             LorvatroBrowser2.controlVisible = True
             LorvatroBrowser2.Cursor = System.Windows.Forms.Cursors.Default
             LorvatroBrowser2.Dock = System.Windows.Forms.DockStyle.Fill
@@ -497,7 +497,7 @@ Partial Public Class frmMain
             LorvatroBrowser2.Size = New System.Drawing.Size(488, 60)
             LorvatroBrowser2.TabIndex = 0
 
-            LorvatroRichtextBox2.BackColor = System.Drawing.Color.FromArgb(CType(203, Byte), CType(219, Byte), CType(234, Byte))
+            LorvatroRichtextBox2.BackColor = System.Drawing.Color.FromArgb(203, 219, 234)
             LorvatroRichtextBox2.Dock = System.Windows.Forms.DockStyle.Fill
             LorvatroRichtextBox2.Font = New System.Drawing.Font("Arial", 8.25!)
             LorvatroRichtextBox2.Location = New System.Drawing.Point(0, 0)
@@ -509,7 +509,7 @@ Partial Public Class frmMain
             LorvatroRichtextBox2.Size = New System.Drawing.Size(488, 60)
             LorvatroRichtextBox2.TabIndex = 0
             tab = New TabPage
-            tab.BackColor = System.Drawing.Color.FromArgb(CType(203, Byte), CType(219, Byte), CType(234, Byte))
+            tab.BackColor = System.Drawing.Color.FromArgb(203, 219, 234)
             tab.Controls.Add(Me.LorvatroBrowser2)
             tab.Location = New System.Drawing.Point(4, 24)
             tab.Name = "tabDirectory"
@@ -531,7 +531,7 @@ Partial Public Class frmMain
         End If
     End Sub
     Private Sub removeXML()
-        Dim tab As New EPOtabPage
+        Dim tab As EPOtabPage
         tab = Me.tabControlSend.SelectedTab
         ' Only tabs whose name starts with "dynamic" can be removed this way.
         If tab.Name.StartsWith("dynamic") Then
@@ -558,9 +558,9 @@ Partial Public Class frmMain
             Dim endHost As Integer = startHost + address.Host.Length
             ' The search starts at the host end, so a path text that also occurs inside the scheme
             ' or host is not matched.
-            Dim k As Integer = Me.txtURL.Text.IndexOf(address.AbsolutePath, endHost)
-            If k > endHost Then 'replace it
-                port = Me.txtURL.Text.Substring(endHost + 1, k - endHost - 1)
+            Dim pathStart As Integer = Me.txtURL.Text.IndexOf(address.AbsolutePath, endHost)
+            If pathStart > endHost Then 'replace it
+                port = Me.txtURL.Text.Substring(endHost + 1, pathStart - endHost - 1)
                 Me.txtURL.Text = Me.txtURL.Text.Remove(endHost + 1, port.Length).Insert(endHost + 1, Me.numPort.Value)
             Else
                 Me.txtURL.Text = Me.txtURL.Text.Insert(endHost, ":" & Me.numPort.Value)

@@ -68,7 +68,7 @@ Partial Public Class frmMain
             If config.options.returnValue("savenumTimeOut", LocalSetting) <> "" Then
                 numTimeout.Value = config.options.returnValue("savenumTimeOut", LocalSetting)
             Else
-                numTimeout.Value = CType(10, String)
+                numTimeout.Value = 10
             End If
             ' An empty or non-boolean string cannot be cast to Boolean and throws, which leaves
             ' useFireWall False.
@@ -91,8 +91,7 @@ Partial Public Class frmMain
 
         ' The ratio is 1024 divided by the primary screen width. A width of 1280 gives 0.8, and a
         ' width of 2048 gives 0.5.
-        Dim iRes As Double = 1024
-        ClassSharedVariables.ResolutionConst = iRes / System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width
+        ClassSharedVariables.ResolutionConst = 1024 / System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width
 
         AddHandler frmHeaders.UpdateSendHeaders, AddressOf UpdateSendHeaders
         AddHandler frmView.UpdateView, AddressOf UpdateView
