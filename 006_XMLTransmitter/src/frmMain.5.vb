@@ -32,7 +32,7 @@ Partial Public Class frmMain : Inherits LORVATRO.UI.frmUImain
                 ' If Mode cannot be converted, 0 is stored instead and the error is logged.
                 LORVATRO.config.options.saveValue("saveMode", CStr(Mode), WorkingDirectory)
             Catch
-                LORVATRO.config.options.saveValue("saveMode", CStr(0), WorkingDirectory)
+                LORVATRO.config.options.saveValue("saveMode", CStr(eMode.HTTP_POST_GET), WorkingDirectory)
                 AddInfoText(Err.Description, Now, Now, "Alert")
             End Try
             Dim config As LORVATRO.Storage.Configuration
@@ -127,8 +127,6 @@ Partial Public Class frmMain : Inherits LORVATRO.UI.frmUImain
                     retData = ConvertToHTML_(retData)
                 End If
 
-                Dim createTrace As Boolean = True
-
                 Dim x As Boolean = True
                 Dim CertificateFile As String = Nothing
                 ' A certificate is passed only when the URL starts with lowercase "https".
@@ -168,7 +166,7 @@ Partial Public Class frmMain : Inherits LORVATRO.UI.frmUImain
                     ' The count includes tab 0. For example, 4 tabs give 25.
                     prBarValue = CInt(Math.Round(100 / tabControlSend.TabPages.Count, 0))
 
-                    Dim TC As New TagControlClass
+                    Dim TC As TagControlClass
                     TC = CType(tabControlSend.TabPages(j).Tag, TagControlClass)
                     ' A tab without a Tag holds no saved request and is skipped.
                     If TC Is Nothing Then Continue For
@@ -179,7 +177,7 @@ Partial Public Class frmMain : Inherits LORVATRO.UI.frmUImain
             Else
                 prBarValue = 100
 
-                Dim TC As New TagControlClass
+                Dim TC As TagControlClass
                 TC = CType(tabControlSend.SelectedTab.Tag, TagControlClass)
 
                 ' A tab without a Tag cannot be sent, so the user is asked to save the request
@@ -268,7 +266,6 @@ Partial Public Class frmMain : Inherits LORVATRO.UI.frmUImain
     Private Sub MakeHeaders_R_Look()
         Try
             Dim toSubstract As Integer = 11
-            Dim bSize As Boolean = True
             rtxtReceivedHttpHeader.DataSource = Nothing
             rtxtReceivedHttpHeader.DataSource = aLORVATRO_R
 
@@ -354,20 +351,20 @@ Partial Public Class frmMain : Inherits LORVATRO.UI.frmUImain
     End Function
 
     Private Sub AddHeader(ByVal name As String, ByVal value As String)
-        Dim newFound As Boolean = False
+        Dim found As Boolean = False
         ' Every entry with a matching name is updated, not only the first. A new entry is added
         ' only when none matched.
         For i As Integer = 0 To aLORVATRO_H.Count - 1
-            Dim e As New EPOXMLProtocolModuleSSL.HTTPheaders
+            Dim e As EPOXMLProtocolModuleSSL.HTTPheaders
 
             e = CType(aLORVATRO_H(i), EPOXMLProtocolModuleSSL.HTTPheaders)
             If e.Name = name Then
                 e.Value = value
-                newFound = True
+                found = True
             End If
         Next
 
-        If Not newFound Then
+        If Not found Then
             Dim header As New EPOXMLProtocolModuleSSL.HTTPheaders
             header.Name = name
             header.Value = value

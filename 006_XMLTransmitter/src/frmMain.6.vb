@@ -85,13 +85,13 @@ Partial Public Class frmMain
             'Now let's open the configuration file.
             'The best it to create a dataset and close it.
             'The dataset will contain the variables as tables. Very good.
-            Dim dataset1 As New DataSet
+            Dim dataset1 As DataSet
             'Lets rehash the headers and the config file.
-            Dim dt As New System.Data.DataTable
+            Dim dt As System.Data.DataTable
             Dim dc1 As System.Data.DataColumn
             Dim row1 As System.Data.DataRow
             Dim FileName As String
-            Dim Timeout1 As String, OpenWith As String
+            Dim timeout As String, OpenWith As String
 
             'any style sheet loaded ?
             Dim bStylesheet As Boolean = False
@@ -125,7 +125,7 @@ Partial Public Class frmMain
                 'ofcourse, if it is not a configuration file then it will definitely not work
                 'Also note, if the current file is a config file then obviously, there will
                 'be no issue
-                LORVATRO.UI.MessageBox.Show("File " & fileXML & " was not loaded." & Chr(13) & Chr(10) & Err.Description, LORVATRO.UI.msgboxLORVATRO.dlg.OK)
+                LORVATRO.UI.MessageBox.Show("File " & fileXML & " was not loaded." & vbCrLf & Err.Description, LORVATRO.UI.msgboxLORVATRO.dlg.OK)
                 ' By this point the previous send tabs have already been disposed, so returning
                 ' here leaves only tab__0.
                 Exit Sub
@@ -149,7 +149,7 @@ Partial Public Class frmMain
                 'Check that the table has at least.There could also be metadata but we assume user
                 'hasn't entered metadata.
                 If .Columns.Contains("Login") = False Then
-                    LORVATRO.UI.MessageBox.Show("No valid config file." & Chr(13) & Chr(10) & "Login field is missing." & Chr(13) & Chr(10) & Err.Description, LORVATRO.UI.msgboxLORVATRO.dlg.OK)
+                    LORVATRO.UI.MessageBox.Show("No valid config file." & vbCrLf & "Login field is missing." & vbCrLf & Err.Description, LORVATRO.UI.msgboxLORVATRO.dlg.OK)
                     Exit Sub
                 End If
                 'Take one row at a time & create
@@ -192,12 +192,12 @@ Partial Public Class frmMain
                     End Try
                 End Try
 
-                Timeout1 = row1.Item(UCase("Timeout"))
+                timeout = row1.Item(UCase("Timeout"))
                 ' An empty Timeout defaults to 10 seconds. A value outside numTimeout's
                 ' Minimum..Maximum, or a non-numeric value, throws and aborts the load through the
                 ' outer Catch. The same applies to Port.
-                If Timeout1 = "" Then Timeout1 = 10
-                numTimeout.Value = CInt(Timeout1)
+                If timeout = "" Then timeout = 10
+                numTimeout.Value = CInt(timeout)
                 numPort.Value = CInt(row1.Item(UCase("Port")))
 
                 Try
@@ -340,7 +340,7 @@ Partial Public Class frmMain
 
                         ElseIf dc1.ToString = "tab_" + i.ToString + "FileNameXMLConfig" Then
                             'Beta5 applicable
-                            Dim TagData As New TagControlClass
+                            Dim TagData As TagControlClass
                             Dim FileNameXMLConfig As String
                             FileNameXMLConfig = row1.Item(UCase("tab_" + i.ToString + "FileNameXMLConfig"))
                             If FileNameXMLConfig Is Nothing Then FileNameXMLConfig = ""
@@ -538,7 +538,7 @@ Partial Public Class frmMain
 
             'put shared http headers into relevant textbox, but only if they exist
             If dataset1.Tables.Contains("HEADERS") Then
-                Dim dtHeaders As New System.Data.DataTable
+                Dim dtHeaders As System.Data.DataTable
                 Dim rHeader As System.Data.DataRow
 
                 'make new datatabale object for each configuration open, make sure
@@ -587,7 +587,7 @@ Partial Public Class frmMain
 
             'set up the webservice tag for the current tab
             Try
-                Dim tg As New TagControlClass
+                Dim tg As TagControlClass
                 ' The selected tab's Tag must be a TagControlClass; anything else throws and is
                 ' only reported.
                 tg = CType(tabControlSend.SelectedTab.Tag, TagControlClass)

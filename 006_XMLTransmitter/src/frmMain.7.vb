@@ -99,7 +99,7 @@ Partial Public Class frmMain
             ' fixed colour below.
             btnStyleSheet.Color = Color.Red
         Else
-            btnStyleSheet.Color = Color.FromArgb(CType(203, Byte), CType(219, Byte), CType(234, Byte))
+            btnStyleSheet.Color = Color.FromArgb(203, 219, 234)
 
         End If
 
@@ -123,14 +123,13 @@ Partial Public Class frmMain
                 Dim Temp As HTTPheaders
                 Dim i As Integer
                 Try
-                    Dim postFound As Boolean
-                    postFound = False
+                    Dim contentLengthFound As Boolean
+                    contentLengthFound = False
                     For i = 0 To aLORVATRO_H.Count - 1 Step 1
-                        Temp = New HTTPheaders
                         Temp = aLORVATRO_H(i)
 
                         If Temp.Name = "ContentLength" Then
-                            postFound = True
+                            contentLengthFound = True
                             ' The header value is the character count of newText. For example,
                             ' "<a/>" gives 4.
                             Temp.Value = newText.Length
@@ -161,19 +160,19 @@ Partial Public Class frmMain
 
     Private Sub MenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem9.Click
         Dim FileName As String
-        Dim LocalSettings As String
+        Dim sPathForConfiguration As String
         Try
-            LocalSettings = LORVATRO.config.options.returnValue("savetxtConfig", LocalSetting)
+            sPathForConfiguration = LORVATRO.config.options.returnValue("savetxtConfig", LocalSetting)
         Catch
-            LocalSettings = ""
+            sPathForConfiguration = ""
         End Try
 
         ' When no stored path is available, the last folder used in a dialog is offered.
-        If LocalSettings.Length = 0 Then
-            LocalSettings = OpenConfigurationFileDialogLastPath
+        If sPathForConfiguration.Length = 0 Then
+            sPathForConfiguration = OpenConfigurationFileDialogLastPath
         End If
 
-        FileName = DLGsaveConfig(dlgType.xml, LocalSettings, Nothing)
+        FileName = DLGsaveConfig(dlgType.xml, sPathForConfiguration, Nothing)
         If Not FileName Is Nothing Then
 
             Try
@@ -206,7 +205,7 @@ Partial Public Class frmMain
 
                 End If
             Catch ex As Exception
-                MessageBox.Show("Configuration was not stored." & vbCrLf & ex.Message.ToString, msgboxLORVATRO.dlg.Err)
+                MessageBox.Show("Configuration was not stored." & vbCrLf & ex.Message, msgboxLORVATRO.dlg.Err)
             End Try
         End If
 
@@ -232,7 +231,7 @@ Partial Public Class frmMain
                 fileName = Var.SharedVariables.WorkingDirectory & "Config\" & "config_" & Guid.NewGuid.ToString & ".xml"
             End If
 
-            Dim LorvatroRichtextbox As SharedClassClasses.XMLEPOTab
+            Dim tabSettings As SharedClassClasses.XMLEPOTab
             Dim rich As EPOrichtextBoxXML2
 
             t.TableName = "Configuration"
@@ -310,8 +309,6 @@ Partial Public Class frmMain
                     tbl.Columns.Add(x)
 
                     ' Store to DataSet Tabpage Request.
-                    myTagClass = New TagControlClass
-
                     myTagClass = tabControlSend.TabPages(p).Tag
                     tbl.Rows(0)(x) = myTagClass.FileName
 
@@ -322,7 +319,6 @@ Partial Public Class frmMain
                     Me.txtCurrentFile.Text = myTagClass.FileName
 
                     Try
-                        LorvatroRichtextbox = New SharedClassClasses.XMLEPOTab
                         rich = New EPOrichtextBoxXML2
                         rich.CollapsePanels()
 
@@ -330,13 +326,13 @@ Partial Public Class frmMain
 
 
                             rich = CType(tabControlSend.TabPages(p).Controls(0), EPOrichtextBoxXML2)
-                            LorvatroRichtextbox = rich.XMLEPOTabGet
+                            tabSettings = rich.XMLEPOTabGet
 
                             ' The tab's text is saved to its file before its paths are recorded,
                             ' so the stored paths point at current content.
                             rich.Save1(myTagClass.FileName)
 
-                            If Not (LorvatroRichtextbox Is Nothing) Then
+                            If Not (tabSettings Is Nothing) Then
 
                                 tbl.Columns.Add(x & "FileNameXML")
                                 tbl.Columns.Add(x & "FileNameXMLConfig")
@@ -347,11 +343,11 @@ Partial Public Class frmMain
                                 ' were written.
                                 tbl.Columns.Add(x & "End")
 
-                                tbl.Rows(0)(x & "FileNameXML") = LorvatroRichtextbox.FileNameXML
+                                tbl.Rows(0)(x & "FileNameXML") = tabSettings.FileNameXML
                                 tbl.Rows(0)(x & "FileNameXMLConfig") = myTagClass.FileNameConfig
-                                tbl.Rows(0)(x & "FileNameXSL") = LorvatroRichtextbox.FileNameXSL
-                                tbl.Rows(0)(x & "UseXSL") = LorvatroRichtextbox.UseXSL
-                                tbl.Rows(0)(x & "FileNameSend") = LorvatroRichtextbox.FileNameSend
+                                tbl.Rows(0)(x & "FileNameXSL") = tabSettings.FileNameXSL
+                                tbl.Rows(0)(x & "UseXSL") = tabSettings.UseXSL
+                                tbl.Rows(0)(x & "FileNameSend") = tabSettings.FileNameSend
                                 tbl.Rows(0)(x & "End") = True
                             End If
 
@@ -398,19 +394,18 @@ Partial Public Class frmMain
                         tbl.Rows(0)(s) = x
 
                         Try
-                            Dim LorvatroRichtextboxReceived As SharedClassClasses.XMLEPOTab
+                            Dim receivedTabSettings As SharedClassClasses.XMLEPOTab
 
-                            LorvatroRichtextboxReceived = New SharedClassClasses.XMLEPOTab
                             rich = New EPOrichtextBoxXML2
                             rich.CollapsePanels()
 
 
                             rich = CType(tabControlReceived.TabPages(z).Controls(0), EPOrichtextBoxXML2)
-                            LorvatroRichtextboxReceived = rich.XMLEPOTabGet
+                            receivedTabSettings = rich.XMLEPOTabGet
 
                             rich.Save1(x)
 
-                            If Not (LorvatroRichtextboxReceived Is Nothing) Then
+                            If Not (receivedTabSettings Is Nothing) Then
 
                                 tbl.Columns.Add(s & "FileNameXML")
 
@@ -419,12 +414,12 @@ Partial Public Class frmMain
                                 tbl.Columns.Add(s & "FileNameSend")
                                 tbl.Columns.Add(s & "End")
 
-                                tbl.Rows(0)(s & "FileNameXML") = LorvatroRichtextboxReceived.FileNameXML
+                                tbl.Rows(0)(s & "FileNameXML") = receivedTabSettings.FileNameXML
 
-                                tbl.Rows(0)(s & "FileNameXSL") = LorvatroRichtextboxReceived.FileNameXSL
-                                tbl.Rows(0)(s & "UseXSL") = LorvatroRichtextboxReceived.UseXSL
+                                tbl.Rows(0)(s & "FileNameXSL") = receivedTabSettings.FileNameXSL
+                                tbl.Rows(0)(s & "UseXSL") = receivedTabSettings.UseXSL
 
-                                tbl.Rows(0)(s & "FileNameSend") = LorvatroRichtextboxReceived.FileNameSend
+                                tbl.Rows(0)(s & "FileNameSend") = receivedTabSettings.FileNameSend
                                 tbl.Rows(0)(s & "End") = True
                             End If
 
@@ -479,7 +474,7 @@ Partial Public Class frmMain
 
             'Store to DataSet OPTIONS.
             Dim tblO As New DataTable
-            Dim dtOptions As New DataTable
+            Dim dtOptions As DataTable
             dtOptions = LORVATRO.config.options.GetTable1(SharedVariables.WorkingDirectory)
             tblO.TableName = "OPTIONS"
             ds.Tables.Add(tblO)
@@ -589,10 +584,7 @@ Partial Public Class frmMain
 
 #Region "MENU OPEN CONFIGURATION"
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpenConfig.myClick
-        Dim LoadState As New System.Collections.ArrayList
-        Dim LoadStateH As New System.Collections.ArrayList
-
+    Private Sub btnOpenConfig_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpenConfig.myClick
 
         Try
 
@@ -641,7 +633,7 @@ Partial Public Class frmMain
         ' The port is written into the URL only in HTTP_POST_GET and SOAP modes.
         If Me.Mode = frmMain.eMode.HTTP_POST_GET Or Me.Mode = frmMain.eMode.SOAP Then
             ' Only a URL beginning with lower-case "ftp" is left unchanged.
-            If UCase(txtURL.Text.StartsWith("ftp")) Then
+            If txtURL.Text.StartsWith("ftp") Then
                 Exit Sub
             End If
 
@@ -767,18 +759,18 @@ Partial Public Class frmMain
 
         Try
             Dim i As Integer
-            Dim myHeader As Boolean
+            Dim soapActionFound As Boolean
 
-            myHeader = False
+            soapActionFound = False
 
             For i = 0 To aLORVATRO_H.Count - 1 Step 1
-                Dim Temp As New HTTPheaders
+                Dim Temp As HTTPheaders
                 Temp = aLORVATRO_H(i)
 
                 ' SOAPAction is matched without regard to case. When no such header exists, a
                 ' "soapAction" header is added below.
                 If Temp.Name.ToUpper = "SOAPACTION" Then
-                    myHeader = True
+                    soapActionFound = True
 
                     Temp.Value = TelreDor.SharedVariables.Action
                 End If
@@ -791,7 +783,7 @@ Partial Public Class frmMain
             Next
 
 
-            If Not myHeader Then
+            If Not soapActionFound Then
                 Dim Temp As New HTTPheaders
 
                 Temp.Value = TelreDor.SharedVariables.Action
@@ -839,7 +831,6 @@ Partial Public Class frmMain
         End Try
 
         Dim rich As EPOrichtextBoxXML2
-        Dim SelectedTabPage As TabPage
 
         If sopenConfig.Length = 0 Then
             sopenConfig = OpenConfigurationFileDialogLastPath
@@ -851,8 +842,6 @@ Partial Public Class frmMain
         FileName = DLGsave(dlgType.txt, sopenConfig, rich.FileNameCaption)
         If Not (FileName Is Nothing) AndAlso FileName.Length > 0 Then
             OpenConfigurationFileDialogLastPath = System.IO.Path.GetDirectoryName(FileName)
-
-            SelectedTabPage = New TabPage
 
             Try
                 rich.SaveSTREAM1(FileName)
