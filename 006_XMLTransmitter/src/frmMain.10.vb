@@ -57,7 +57,7 @@ Partial Public Class frmMain
     Private Sub txtURL_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtURL.Move
     End Sub
 
-    Private Sub MenuStrip1_ItemClicked_1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles MenuMain.ItemClicked
+    Private Sub MenuMain_ItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles MenuMain.ItemClicked
 
     End Sub
 
@@ -97,7 +97,7 @@ Partial Public Class frmMain
 
 
     Private Sub btnPUT_myClick(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim pTagControlClass As New TagControlClass
+        Dim pTagControlClass As TagControlClass
         ' The request file comes from the tag of the second send tab (index 1), not from the
         ' selected tab.
         pTagControlClass = tabControlSend.TabPages(1).Tag
@@ -143,9 +143,9 @@ Partial Public Class frmMain
         Dim i As Integer
         If comMethod.Text = "OPTIONS" Then
             For i = 0 To aLORVATRO_R.Count - 1
-                Dim pHTTPheade As New EPOXMLProtocolModuleSSL.HTTPheaders
-                pHTTPheade = aLORVATRO_R(i)
-                str = str + pHTTPheade.Name + " : " + pHTTPheade.Value + vbCrLf
+                Dim pHTTPheader As EPOXMLProtocolModuleSSL.HTTPheaders
+                pHTTPheader = aLORVATRO_R(i)
+                str = str + pHTTPheader.Name + " : " + pHTTPheader.Value + vbCrLf
 
             Next
         End If
@@ -168,17 +168,16 @@ Partial Public Class frmMain
     End Sub
 
     Private Function FindSoapActionHeader() As String
-        Dim pHTTPheade As EPOXMLProtocolModuleSSL.HTTPheaders
+        Dim pHTTPheader As EPOXMLProtocolModuleSSL.HTTPheaders
         Dim i As Integer
         Dim r As String = ""
 
         For i = 0 To aLORVATRO_H.Count - 1
-            pHTTPheade = New HTTPheaders
-            pHTTPheade = aLORVATRO_H(i)
+            pHTTPheader = aLORVATRO_H(i)
             ' Header names match case-insensitively. The first SOAPACTION wins, and an empty
             ' string means none was found.
-            If pHTTPheade.Name.ToUpper = "SOAPACTION" Then
-                r = pHTTPheade.Value
+            If pHTTPheader.Name.ToUpper = "SOAPACTION" Then
+                r = pHTTPheader.Value
                 Exit For
             End If
         Next
@@ -261,19 +260,19 @@ Partial Public Class frmMain
     End Function
 
 
-    Private Sub btnLoad_myClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOpenResponse.myClick
+    Private Sub btnOpenResponse_myClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOpenResponse.myClick
         Dim Data As String = ""
 
         Dim fileName As String
-        Dim Directory As String
+        Dim folder As String
         Try
-            Directory = returnValue("savetxtXML", LocalSetting)
+            folder = returnValue("savetxtXML", LocalSetting)
         Catch
-            Directory = ""
+            folder = ""
 
         End Try
-        If Directory.Length = 0 Then Directory = OpenConfigurationFileDialogLastPath
-        fileName = DLGopen(dlgType.xml, Directory)
+        If folder.Length = 0 Then folder = OpenConfigurationFileDialogLastPath
+        fileName = DLGopen(dlgType.xml, folder)
 
         If Not fileName Is Nothing AndAlso fileName.Length > 0 Then
             ' The folder is kept for the next open when no folder is stored under savetxtXML.
@@ -288,7 +287,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub btnLoad_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpenResponse.Load
+    Private Sub btnOpenResponse_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpenResponse.Load
 
     End Sub
 
@@ -488,7 +487,7 @@ Partial Public Class frmMain
             RemoveHttpHeaders()
             SaveRequest(Nothing, True)
             Dim Response As String
-            Dim pTagControlClass As New TagControlClass
+            Dim pTagControlClass As TagControlClass
             pTagControlClass = CType(tabControlSend.SelectedTab.Tag, TagControlClass)
             ' By this point the headers are already removed and the request saved. Without a tag
             ' on the selected send tab nothing is posted.
@@ -700,11 +699,11 @@ Partial Public Class frmMain
             AddInfoText("Creation WSDL: request and response displayed", Now, Now, True)
 
             Dim pCreateWSDL As New TelreDor.CreateWSDL
-            Dim declaration As String = Chr(34)
+            Dim quote As String = Chr(34)
             ' Chr(34) is the double quote, so these are the literal attributes xmlns:tns="" and
             ' targetNamespace="". Both are removed from the finished WSDL below.
-            Dim declarationNameSpace As String = "xmlns:tns=" & declaration & declaration
-            Dim targetNameSpace As String = "targetNamespace=" & declaration & declaration
+            Dim declarationNameSpace As String = "xmlns:tns=" & quote & quote
+            Dim targetNameSpace As String = "targetNamespace=" & quote & quote
 
 
             requestStr = pCreateWSDL.ReparseXMLtoWSDLPattern(requestStr, True)
@@ -743,7 +742,6 @@ Partial Public Class frmMain
             ' every METHOD header gets POST. If no SOAPACTION header exists, one is added after
             ' the loop.
             For i = 0 To aLORVATRO_H.Count - 1
-                pHTTPheader = New HTTPheaders
                 pHTTPheader = aLORVATRO_H(i)
                 If pHTTPheader.Name.ToUpper = "SOAPACTION" Then
                     SOAPActionInRequest = True
@@ -785,7 +783,7 @@ Partial Public Class frmMain
 
 
                     For i = 0 To filecontents.Count - 1
-                        Dim k As New XSDschema
+                        Dim k As XSDschema
                         k = CType(filecontents(i), XSDschema)
                         Dim FileContentXSD_ As String = k.XSDContent
                         Dim FileNameXSD_ As String = k.FileNameXSD

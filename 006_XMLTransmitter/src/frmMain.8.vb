@@ -22,14 +22,14 @@ Partial Public Class frmMain
     ''' Saves every request tab except tab__0, creating a file for never-saved tabs. Other errors
     ''' for a single tab are swallowed and the loop goes on.
     ''' </summary>
-    Private Sub SaveRequest(Optional ByVal myFileName As String = Nothing, Optional NeedStart As Boolean = True)
+    Private Sub SaveRequest(Optional ByVal myFileName As String = Nothing, Optional onlyChanged As Boolean = True)
         'Save the action
         Try
             Dim newTab As Boolean
             Dim FileName As String
             Dim i As Integer = 0
             Dim TabText As String
-            Dim tagCls As New TagControlClass
+            Dim tagCls As TagControlClass
             Dim NewFileName As String
             Dim rtx3 As LORVATRO.UI.EPOrichtextBoxXML2
             For i = 0 To tabControlSend.TabPages.Count - 1
@@ -59,9 +59,9 @@ Partial Public Class frmMain
                             tabControlSend.TabPages(i).Tag = tagCls
                             FileName = NewFileName
                         End If
-                        ' Only tabs whose title ends with "*" are written, unless NeedStart is
+                        ' Only tabs whose title ends with "*" are written, unless onlyChanged is
                         ' False, which forces every tab except tab__0 to be saved.
-                        If (TabText.EndsWith("*") Or Not NeedStart) Then
+                        If (TabText.EndsWith("*") Or Not onlyChanged) Then
                             Try
                                 rtx3 = tabControlSend.TabPages(i).Controls(0)
                                 rtx3.SaveSTREAM1(FileName)
@@ -132,11 +132,11 @@ Partial Public Class frmMain
         Dim TempByteDestinationData As Byte()
         ' Encoding.GetEncoding throws ArgumentException for an unknown charset name. Characters
         ' the output charset cannot represent come out as its replacement character.
-        Dim ASCII As Encoding = Encoding.GetEncoding(outCharSet)
-        Dim UTF8 As Encoding = Encoding.GetEncoding(inCharSet)
-        TempByteSourceData = UTF8.GetBytes(CType(SourceData, String))
-        TempByteDestinationData = Encoding.Convert(UTF8, ASCII, TempByteSourceData)
-        Dim Chars() As Char = ASCII.GetChars(TempByteDestinationData)
+        Dim outEncoding As Encoding = Encoding.GetEncoding(outCharSet)
+        Dim inEncoding As Encoding = Encoding.GetEncoding(inCharSet)
+        TempByteSourceData = inEncoding.GetBytes(SourceData)
+        TempByteDestinationData = Encoding.Convert(inEncoding, outEncoding, TempByteSourceData)
+        Dim Chars() As Char = outEncoding.GetChars(TempByteDestinationData)
         DestinationData = Nothing
         Dim intCount As Integer
         For intCount = 0 To Chars.Length - 1
@@ -234,7 +234,6 @@ Partial Public Class frmMain
             Catch
                 TabText = c.Name
             End Try
-            '16.9
             TabText = TabText.Replace(vbCr, "")
             TabText = TabText.Replace(vbLf, "")
             TabText = TabText.Replace(vbTab, "")
@@ -275,7 +274,7 @@ Partial Public Class frmMain
         System.Windows.Forms.Application.DoEvents()
 
         Dim CertFileName As String
-        Dim c As ProtocolThread
+        Dim protocol As ProtocolThread
         ' Only URLs starting with lowercase "https" pass the certificate file, because StartsWith
         ' is case-sensitive here.
         If txtURL.Caption.StartsWith("https") Then
@@ -283,7 +282,6 @@ Partial Public Class frmMain
         Else
             CertFileName = Nothing
         End If
-        '18.16
         Dim Query As String = Nothing
         Dim ThreadGet As System.Threading.Thread
         Dim currentMethod As eMethod = pMethod
@@ -292,10 +290,10 @@ Partial Public Class frmMain
         If currentMethod = eMethod.ePOST Then
             currentMethod = eMethod.eGET
         End If
-        c = New ProtocolThread(Me, txtUsername.Caption, txtPassword.Caption, txtURL.Caption, numTimeout.Caption, useFireWall, CertFileName, aLORVATRO_H, startDate, createNewTab, Nothing, currentMethod, True, Nothing, Query, AddressOf GetThreadCompleted)
+        protocol = New ProtocolThread(Me, txtUsername.Caption, txtPassword.Caption, txtURL.Caption, numTimeout.Caption, useFireWall, CertFileName, aLORVATRO_H, startDate, createNewTab, Nothing, currentMethod, True, Nothing, Query, AddressOf GetThreadCompleted)
         ' The request runs on its own thread named after the URL, and results arrive through
         ' GetThreadCompleted.
-        ThreadGet = New Thread(AddressOf c.BeginProcessingGET)
+        ThreadGet = New Thread(AddressOf protocol.BeginProcessingGET)
         ThreadGet.Name = txtURL.Caption
         ThreadGet.Start()
     End Sub
@@ -313,7 +311,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub MenuItem32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem32.Click
-        Dim filen As String
+        Dim fileName As String
         Dim i As Integer
         Dim myStr As String = ""
         Dim savetxtLog As String
@@ -322,8 +320,8 @@ Partial Public Class frmMain
         Catch
             savetxtLog = Nothing
         End Try
-        filen = DLGsave(dlgType.txt, savetxtLog, "log_program_" & Now.ToLongDateString & ".txt")
-        If filen Is Nothing Then
+        fileName = DLGsave(dlgType.txt, savetxtLog, "log_program_" & Now.ToLongDateString & ".txt")
+        If fileName Is Nothing Then
             Exit Sub
         End If
         Dim info As New cnet.LORVATROInfo
@@ -342,7 +340,7 @@ Partial Public Class frmMain
             myStr = myStr & vbCrLf
         Next i
         Try
-            Dim myOut As New IO.StreamWriter(filen)
+            Dim myOut As New IO.StreamWriter(fileName)
             myOut.Write(myStr)
             myOut.Close()
         Catch
@@ -365,7 +363,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClear.myClick
+    Private Sub btnClear_myClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClear.myClick
         Dim pC As New System.Drawing.Point
         pC.X = Me.Location.X + btnClear.Location.X + btnClear.Width - 10
         pC.Y = Me.Location.Y + btnClear.Location.Y + btnClear.Height + 30
@@ -446,20 +444,19 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub SaveConfigurationWithFileAtachment(ByVal fFileName As String)
-        Dim doc4 As String
+        Dim configFile As String
         Try
-            doc4 = Var.SharedVariables.WorkingDirectory & "Config\config_" & System.IO.Path.GetFileNameWithoutExtension(fFileName) & ".xml"
+            configFile = Var.SharedVariables.WorkingDirectory & "Config\config_" & System.IO.Path.GetFileNameWithoutExtension(fFileName) & ".xml"
             ' The old file is deleted first so the new configuration replaces it. For "req1.xml"
             ' the path is WorkingDirectory & "Config\config_req1.xml".
-            If System.IO.File.Exists(doc4) Then System.IO.File.Delete(doc4)
-            SaveConfiguration(doc4, False)
+            If System.IO.File.Exists(configFile) Then System.IO.File.Delete(configFile)
+            SaveConfiguration(configFile, False)
         Catch
             AddInfoText(Err.Description, Now, Now, "Alert")
         End Try
     End Sub
     Private Sub BtnPOstSelected_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPost.myClick
 
-        ' NEW 16.23
 
         Try
             StoreUri()
@@ -551,7 +548,7 @@ Partial Public Class frmMain
 
     Private Function LoadItem(ByVal FileName As String, ByRef Destination As String, ByRef Description As String) As Boolean
         Dim dsItem As New DataSet
-        Dim dtItem As New DataTable
+        Dim dtItem As DataTable
         Dim rowItem As DataRow
         Try
             If Not FileName Is Nothing Then

@@ -45,7 +45,7 @@ Partial Public Class frmMain
         btnGEt_Click(Nothing, Nothing)
     End Sub
 
-    Public Sub makeProgess()
+    Public Sub makeProgress()
         For i As Integer = 0 To 100
             ' DoEvents lets queued messages run on every step, so the bar repaints and other
             ' handlers may run during the loop.
@@ -82,8 +82,8 @@ Partial Public Class frmMain
     ''' ArrayList raises no change notifications, so the grid is unbound and rebound to make it read
     ''' the list again.
     ''' </summary>
-    Private Sub UpdateSendHeaders(ByVal x As ArrayList)
-        aLORVATRO_H = x
+    Private Sub UpdateSendHeaders(ByVal headers As ArrayList)
+        aLORVATRO_H = headers
         rtxtSendHttpHeader.DataSource = Nothing
         rtxtSendHttpHeader.DataSource = aLORVATRO_H
     End Sub
@@ -142,7 +142,7 @@ Partial Public Class frmMain
 
 
    
-    Private Sub btnUp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnImportWSDL.myClick
+    Private Sub btnImportWSDL_myClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnImportWSDL.myClick
         Me.StoreUri()
 
         Dim p As Point = New Point
@@ -165,7 +165,7 @@ Partial Public Class frmMain
         pBar = eBar.none
     End Sub
 
-    Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles Timer1.Elapsed
+    Private Sub Timer1_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles Timer1.Elapsed
         ' The bar makes one full sweep per start: at Maximum the timer stops itself and the bar
         ' returns to 0.
         If prBar.Value < prBar.Maximum Then
@@ -206,17 +206,17 @@ Partial Public Class frmMain
 
     End Sub
     Private Sub WSDLlink()
-        Dim steart As Integer
+        Dim asmxIndex As Integer
         ' Both searches are case-sensitive, so "?WSDL" and ".ASMX" are not matched. A URL that
         ' already contains "?wsdl" is sent unchanged.
         If txtURL.Text.IndexOf("?wsdl") = -1 Then
-            steart = txtURL.Text.IndexOf(".asmx")
-            If steart = -1 Then
+            asmxIndex = txtURL.Text.IndexOf(".asmx")
+            If asmxIndex = -1 Then
                 ' When no .asmx is found the message is shown, but "?wsdl" is still appended and
                 ' the GET below still runs.
-                LORVATRO.UI.MessageBox.Show("Please define valid web service link." & vbNewLine & Err.Description, CType(0, msgboxLORVATRO.dlg))
+                LORVATRO.UI.MessageBox.Show("Please define valid web service link." & vbNewLine & Err.Description, msgboxLORVATRO.dlg.OK)
             Else
-                txtURL.Text = txtURL.Text.Substring(0, steart + 5)
+                txtURL.Text = txtURL.Text.Substring(0, asmxIndex + 5)
             End If
 
             txtURL.Text = txtURL.Text() + "?wsdl"
@@ -303,7 +303,7 @@ Partial Public Class frmMain
 
         Dim myMag As msgboxLORVATRO
         If StrOut.Length = 0 Then
-            myMag = New msgboxLORVATRO(CType(2, msgboxLORVATRO.dlg), "Please type file name.", Var.SharedVariables.ApplicationName, "", "")
+            myMag = New msgboxLORVATRO(msgboxLORVATRO.dlg.Warning, "Please type file name.", Var.SharedVariables.ApplicationName, "", "")
         Else
             SaveRequestAS(StrOut)
         End If
@@ -319,11 +319,11 @@ Partial Public Class frmMain
             ' Name and default caption use the tab count before the add, which is the new tab's
             ' index. With two tabs open, the new one is "tab_2" with caption "Request 2".
             tempTabPage.Name = "tab_" & tabControlSend.TabPages.Count.ToString
-            Dim xx As String = "Request_" & Guid.NewGuid.ToString
+            Dim requestName As String = "Request_" & Guid.NewGuid.ToString
             ' WorkingDirectory is joined without a separator, so it must end with one. "C:\App\"
             ' with LogDirectory "Logs" gives "C:\App\XML\Logs\Request_<guid>.xml". The folder must
             ' already exist; StreamWriter does not create it.
-            Dim myfilename As String = "XML\" & Me.LogDirectory & "\" & xx & ".xml"
+            Dim myfilename As String = "XML\" & Me.LogDirectory & "\" & requestName & ".xml"
             myfilename = Var.SharedVariables.WorkingDirectory & myfilename
             If File.Exists(myfilename) = True Then File.Delete(myfilename)
             If File.Exists(myfilename) = False Then
@@ -600,7 +600,6 @@ Partial Public Class frmMain
             ' Every header named METHOD, in any letter case, gets the combo text. If there is no
             ' such header, none is added.
             For k = 0 To aLORVATRO_H.Count - 1
-                EPOH = New EPOXMLProtocolModuleSSL.HTTPheaders
                 EPOH = aLORVATRO_H(k)
                 If EPOH.Name.ToUpper = "METHOD" Then
                     HFound = True
@@ -627,7 +626,7 @@ Partial Public Class frmMain
         createBlankPage(False, "")
     End Sub
 
-    Private Sub EpObutton1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDeleteSend.Load
+    Private Sub btnDeleteSend_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDeleteSend.Load
 
     End Sub
 
@@ -653,7 +652,7 @@ Partial Public Class frmMain
                 ' 1, TabControl picks the next selection. The configuration named in the newly
                 ' selected tab's tag is then reloaded. Any failure is logged as an alert.
                 If cindex - 1 > 0 Then Me.tabControlSend.SelectedIndex = cindex - 1
-                Dim myTag As New TagControlClass
+                Dim myTag As TagControlClass
                 myTag = Me.tabControlSend.SelectedTab.Tag
                 If myTag.FileNameConfig <> "" Then LoadFromConfigurationFile(myTag.FileNameConfig)
             Catch
@@ -667,7 +666,7 @@ Partial Public Class frmMain
         ' The first response tab is never removed.
         If Me.tabControlReceived.SelectedTab.Name <> received_tab__0.Name Then
             Try
-                Dim myTag As New TagControlClass
+                Dim myTag As TagControlClass
                 myTag = Me.tabControlReceived.SelectedTab.Tag
                 ' The response file is deleted before its tab is disposed. If the delete fails,
                 ' the error is logged and the tab is still removed.
