@@ -8,7 +8,7 @@ Partial Public Class frmMain
 		Dim subRequest As String = ""
 		Dim subResponse As String = ""
 
-		Dim telreDor As New TelreDor.CreateWSDL
+		Dim wsdlCreator As New TelreDor.CreateWSDL
 
 		Dim success1 As Boolean = True
 
@@ -29,15 +29,15 @@ Partial Public Class frmMain
 			Me.AddInfoText("Creation WSDL from the LORVATRO IF file started", Now, Now, "true")
 
 			'find operation name
-			OperationName = telreDor.FindOperationNameEPOFM(Content, hasOperationName, "EPOFMIF_OPERATION")
+			OperationName = wsdlCreator.FindOperationNameEPOFM(Content, hasOperationName, "EPOFMIF_OPERATION")
 			' hasOperationName is passed by reference and reused by all three lookups, so each
 			' check here only reads the flag left by the call just above it.
 			If hasOperationName = False Then success1 = False
 			'find operation namespace
-			OperationNamespace = telreDor.FindOperationNamespaceEPOFM(Content, hasOperationName)
+			OperationNamespace = wsdlCreator.FindOperationNamespaceEPOFM(Content, hasOperationName)
 			If hasOperationName = False Then success1 = False
 			'find URL
-			url = telreDor.FindOperationNameEPOFM(Content, hasOperationName, "EPOFMIF_URI")
+			url = wsdlCreator.FindOperationNameEPOFM(Content, hasOperationName, "EPOFMIF_URI")
 			If hasOperationName = False Then success1 = False
 
 			' If the file gives no EPOFMIF_URI, the URL from the address box is used instead, so
@@ -58,14 +58,14 @@ Partial Public Class frmMain
 			End If
 
 			'find request
-			subRequest = telreDor.FindSubQueryEPOFM(Content, hasOperationName, "EPOFMIF_REQUEST", OperationName, OperationNamespace)
+			subRequest = wsdlCreator.FindSubQueryEPOFM(Content, hasOperationName, "EPOFMIF_REQUEST", OperationName, OperationNamespace)
 			' A request or response part that cannot be read shows its error, and the creation stops.
 			If hasOperationName = False Then
 				createBlankPage(False, "", subRequest, False, True, "Error")
 				Exit Sub
 			End If
 			'find response
-			subResponse = telreDor.FindSubQueryEPOFM(Content, hasOperationName, "EPOFMIF_RESPONSE", OperationName, OperationNamespace)
+			subResponse = wsdlCreator.FindSubQueryEPOFM(Content, hasOperationName, "EPOFMIF_RESPONSE", OperationName, OperationNamespace)
 			If hasOperationName = False Then
 				createBlankPage(False, "", subResponse, False, True, "Error")
 				Exit Sub
@@ -135,7 +135,6 @@ Partial Public Class frmMain
 			' operation name and every METHOD header is forced to POST. A missing METHOD header is
 			' not added.
 			For i As Integer = 0 To aLORVATRO_H.Count - 1
-				h = New EPOXMLProtocolModuleSSL.HTTPheaders
 				h = aLORVATRO_H.Item(i)
 				If h.Name.ToUpper = "SOAPACTION" Then
 					embedded = True
@@ -179,7 +178,6 @@ Partial Public Class frmMain
 						' WSDL text that goes with them.
 						AllResult = Global.TelreDor.XSDFromWSDL.SeparateXSD(wsdl, OperationName, OperationNamespace, aXSD)
 						For i As Integer = 0 To aXSD.Count - 1
-							h1 = New TelreDor.XSDschema
 							h1 = aXSD.Item(i)
 							TextXSD = h1.XSDContent
 							fileNameXSD = h1.FileNameXSD
@@ -229,7 +227,7 @@ Partial Public Class frmMain
 		End If
 		Dim wsdlCreate As New TelreDor.CreateWSDL
 		Dim uri As Uri
-		Dim tabSend As New TabPage
+		Dim tabSend As TabPage
 		tabSend = tabControlSend.SelectedTab
 		Dim reqXML As String = ""
 		Dim respXML As String = ""
@@ -302,15 +300,14 @@ Partial Public Class frmMain
 				Try
 					AllResult = TelreDor.XSDFromWSDL.SeparateXSD(TelreDor.SharedVariables.ResultWSDL, TelreDor.SharedVariables.OperationName, TelreDor.SharedVariables.OperationNamespace, aXSD)
 					For i As Integer = 0 To aXSD.Count - 1
-						h = New TelreDor.XSDschema
 						h = aXSD.Item(i)
 						TextXSD = h.XSDContent
 						fileNameXSD = h.FileNameXSD
 						createBlankPage(False, fileNameXSD, TextXSD, False, Transfer, TelreDor.SharedVariables.OperationName & ".xsd")
 					Next
-					Dim fileNameWSFL As String
-					fileNameWSFL = System.IO.Path.GetTempFileName()
-					createBlankPage(False, fileNameWSFL, AllResult, False, False, TelreDor.SharedVariables.OperationName & ".wsdl")
+					Dim fileNameWSDL As String
+					fileNameWSDL = System.IO.Path.GetTempFileName()
+					createBlankPage(False, fileNameWSDL, AllResult, False, False, TelreDor.SharedVariables.OperationName & ".wsdl")
 				Catch ex As Exception
 					LORVATRO.UI.MessageBox.Show(ex.Message, LORVATRO.UI.msgboxLORVATRO.dlg.Informations)
 				End Try
@@ -390,10 +387,10 @@ Partial Public Class frmMain
 			Dim lorvatroHTTP As New EPOXMLProtocolModuleSSL.HTTP
 			RemoveHttpHeaders()
 
-			Dim proxyUserPass, firewallUserPass As String
+			Dim proxyUser, proxyPassword As String
 			Dim useFirewall As Boolean
 
-			proxyUserPass = LORVATRO.config.options.returnValue("savetxtproxyUser", Var.SharedVariables.WorkingDirectory)
+			proxyUser = LORVATRO.config.options.returnValue("savetxtproxyUser", Var.SharedVariables.WorkingDirectory)
 
 			Try
 				' Convert.ToBoolean throws FormatException for text other than True/False. In that
@@ -404,14 +401,14 @@ Partial Public Class frmMain
 				useFirewall = False
 			End Try
 
-			firewallUserPass = LORVATRO.Secure.myCode.makeCode(LORVATRO.config.options.returnValue("savetxtproxyPass", Var.SharedVariables.WorkingDirectory), LORVATRO.Secure.myCode.enm.Decrypt)
+			proxyPassword = LORVATRO.Secure.myCode.makeCode(LORVATRO.config.options.returnValue("savetxtproxyPass", Var.SharedVariables.WorkingDirectory), LORVATRO.Secure.myCode.enm.Decrypt)
 
 			Dim fireHostname As String
 			fireHostname = LORVATRO.config.options.returnValue("savetxtfireHost", Var.SharedVariables.WorkingDirectory)
 
 			resultCreate = lorvatroHTTP.GetData(Me.txtURL.Caption, txtUsername.Caption, txtPassword.Caption, Me.numTimeout.Value, _
 			aLORVATRO_R, "GET", aLORVATRO_H, ok, txtCertificate.Caption, _
-			useFirewall, fireHostname, proxyUserPass, firewallUserPass)
+			useFirewall, fireHostname, proxyUser, proxyPassword)
 
 			' A SOAP fault is checked first and shown as received. Only a non-fault XML answer
 			' goes on to WSDL creation.
@@ -476,28 +473,28 @@ Partial Public Class frmMain
 
 	Private Sub UpdateConfiguration()
 		Try
-			Dim hmmm As New TagControlClass
+			Dim tabTag As TagControlClass
 
-			hmmm = tabControlSend.SelectedTab.Tag
-			If hmmm.FileNameConfig Is Nothing Then
-				hmmm.FileNameConfig = ""
+			tabTag = tabControlSend.SelectedTab.Tag
+			If tabTag.FileNameConfig Is Nothing Then
+				tabTag.FileNameConfig = ""
 			End If
 
-			If hmmm.FileName Is Nothing Then
-				hmmm.FileName = ""
+			If tabTag.FileName Is Nothing Then
+				tabTag.FileName = ""
 			End If
 
-			If hmmm.FileNameConfig <> "" And hmmm.FileNameConfig.IndexOf("config_last.zip") = -1 And hmmm.FileNameConfig.IndexOf("config_") = -1 Then
-				SaveConfiguration(hmmm.FileNameConfig, False)
+			If tabTag.FileNameConfig <> "" And tabTag.FileNameConfig.IndexOf("config_last.zip") = -1 And tabTag.FileNameConfig.IndexOf("config_") = -1 Then
+				SaveConfiguration(tabTag.FileNameConfig, False)
 			Else
 				Dim filename2 As String
 
-				filename2 = Var.SharedVariables.WorkingDirectory & "Config\" & "config_" & System.IO.Path.GetFileNameWithoutExtension(hmmm.FileName) & ".xml"
+				filename2 = Var.SharedVariables.WorkingDirectory & "Config\" & "config_" & System.IO.Path.GetFileNameWithoutExtension(tabTag.FileName) & ".xml"
 
 				SaveConfiguration(filename2, False)
-				hmmm.FileNameConfig = filename2
+				tabTag.FileNameConfig = filename2
 				' The Tag is assigned again so the tab keeps the new config path.
-				tabControlSend.SelectedTab.Tag = hmmm
+				tabControlSend.SelectedTab.Tag = tabTag
 			End If
 		Catch
 			AddInfoText(Err.Description, Now, Now, "Alert")
@@ -532,11 +529,11 @@ Partial Public Class frmMain
 		CreateWSDLfromEXCNew_General(True)
 	End Sub
 
-	Private Sub EpObutton3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpenRequest.Load
+	Private Sub btnOpenRequest_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpenRequest.Load
 
 	End Sub
 
-	Private Sub EpObutton3_myClick_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpenRequest.myClick
+	Private Sub btnOpenRequest_myClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpenRequest.myClick
 		AddFileToTab()
 	End Sub
 
@@ -643,11 +640,11 @@ Partial Public Class frmMain
 		End Try
 	End Sub
 
-	Private Sub SplitContainer2_Panel1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles SplitContainer2.Paint
+	Private Sub SplitContainer2_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles SplitContainer2.Paint
 
 	End Sub
 
-	Private Sub SplitContainerMain_Panel2_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles SplitContainerMain.Paint
+	Private Sub SplitContainerMain_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles SplitContainerMain.Paint
 
 	End Sub
 
@@ -670,7 +667,7 @@ Partial Public Class frmMain
 	End Sub
 
 
-	Private Sub EpObutton1_Load_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStyleSheetReceived.Load
+	Private Sub btnStyleSheetReceived_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStyleSheetReceived.Load
 
 	End Sub
 
@@ -698,7 +695,7 @@ Partial Public Class frmMain
 	End Sub
 
 
-	Private Sub SplitContainer3_Panel1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles SplitContainer3.MouseMove
+	Private Sub SplitContainer3_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles SplitContainer3.MouseMove
 
 	End Sub
 
@@ -706,7 +703,7 @@ Partial Public Class frmMain
 
 	End Sub
 
-	Private Sub EpObutton3_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnOpenRequest.MouseMove
+	Private Sub btnOpenRequest_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnOpenRequest.MouseMove
 
 	End Sub
 

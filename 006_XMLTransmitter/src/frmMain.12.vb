@@ -118,7 +118,7 @@ Partial Public Class frmMain
     Private Sub RemoveHttpHeaders()
         Try
             For c1 As Integer = 0 To aLORVATRO_H.Count - 1
-                Dim HTTPheader As New EPOXMLProtocolModuleSSL.HTTPheaders
+                Dim HTTPheader As EPOXMLProtocolModuleSSL.HTTPheaders
                 HTTPheader = aLORVATRO_H(c1)
                 If HTTPheader.Name.ToUpper = "SOAPACTION" Then
                     aLORVATRO_H.Remove(HTTPheader)
@@ -219,7 +219,7 @@ Partial Public Class frmMain
         Dim IsText As Boolean = False
         Dim res As String
         Dim FileName As String
-        Dim tag As New TagControlClass
+        Dim tag As TagControlClass
         ' This removes SOAPAction from the form's shared header list, so later requests from this
         ' form are sent without it too.
         RemoveHttpHeaders()
@@ -230,13 +230,13 @@ Partial Public Class frmMain
                 tag = CType(tabControlSend.SelectedTab.Tag, TagControlClass)
             Catch ex As Exception
                 res = ""
-                LORVATRO.UI.MessageBox.Show("Please open EXC IF xml file in the request.", dlgType.txt)
+                LORVATRO.UI.MessageBox.Show("Please open EXC IF xml file in the request.", LORVATRO.UI.msgboxLORVATRO.dlg.Warning)
                 Exit Sub
             End Try
             tag = CType(tabControlSend.SelectedTab.Tag, TagControlClass)
             If tag Is Nothing Then
                 res = ""
-                LORVATRO.UI.MessageBox.Show("Please open EXC IF xml file in the request.", dlgType.txt)
+                LORVATRO.UI.MessageBox.Show("Please open EXC IF xml file in the request.", LORVATRO.UI.msgboxLORVATRO.dlg.Warning)
                 Exit Sub
             Else
                 FileName = tag.FileName
@@ -247,19 +247,19 @@ Partial Public Class frmMain
                 ' The file is read back only after SaveRequest, so the WSDL is built from what is
                 ' on disk at that point.
                 SaveRequest(Nothing, True)
-                Dim dbg As New StreamReader(FileName)
-                res = dbg.ReadToEnd
-                dbg.Close()
+                Dim reader As New StreamReader(FileName)
+                res = reader.ReadToEnd
+                reader.Close()
             Else
                 res = ""
-                LORVATRO.UI.MessageBox.Show("Please open EXC IF xml file in the request.", dlgType.txt)
+                LORVATRO.UI.MessageBox.Show("Please open EXC IF xml file in the request.", LORVATRO.UI.msgboxLORVATRO.dlg.Warning)
                 Exit Sub
             End If
 
             CreateEPOFMIFWSDL(res, False)
 
         Catch
-            LORVATRO.UI.MessageBox.Show(Err.Description, dlgType.txt)
+            LORVATRO.UI.MessageBox.Show(Err.Description, LORVATRO.UI.msgboxLORVATRO.dlg.Warning)
         End Try
     End Sub
 
@@ -268,7 +268,7 @@ Partial Public Class frmMain
         CreateWSDLfromEXC()
     End Sub
 
-    Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemXSD.Click
+    Private Sub ToolStripMenuItemXSD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemXSD.Click
         CreateWsdl()
     End Sub
 
@@ -344,10 +344,10 @@ Partial Public Class frmMain
         frm.URL = txtURL.Caption
         frm.User = txtUsername.Caption
         frm.Password = txtPassword.Caption
-        frm.Timeout = numTimeout.Value.ToString
+        frm.Timeout = numTimeout.Value
 
         For c1 As Integer = 0 To aLORVATRO_H.Count - 1
-            Dim HTTPheaders As New EPOXMLProtocolModuleSSL.HTTPheaders
+            Dim HTTPheaders As EPOXMLProtocolModuleSSL.HTTPheaders
             HTTPheaders = aLORVATRO_H(c1)
             If HTTPheaders.Name.ToUpper = "SOAPACTION" Then
                 frm.SoapAction = HTTPheaders.Value
@@ -412,10 +412,10 @@ Partial Public Class frmMain
         frm.URL = txtURL.Caption
         frm.User = txtUsername.Caption
         frm.Password = txtPassword.Caption
-        frm.Timeout = numTimeout.Value.ToString
+        frm.Timeout = numTimeout.Value
 
         For c1 As Integer = 0 To aLORVATRO_H.Count - 1
-            Dim HTTPheaders As New EPOXMLProtocolModuleSSL.HTTPheaders
+            Dim HTTPheaders As EPOXMLProtocolModuleSSL.HTTPheaders
             HTTPheaders = aLORVATRO_H(c1)
             If HTTPheaders.Name.ToUpper = "SOAPACTION" Then
                 frm.SoapAction = HTTPheaders.Value

@@ -336,7 +336,7 @@ Partial Public Class frmMain
         Dim XMLFileName As String = Nothing
 
         Try
-            Dim TC As New TagControlClass
+            Dim TC As TagControlClass
             ' The selected tab's Tag must be a TagControlClass. Otherwise the error is swallowed
             ' and nothing opens.
             TC = CType(tabControlSend.SelectedTab.Tag, TagControlClass)
@@ -610,7 +610,7 @@ Partial Public Class frmMain
         ' When neither the given path nor the derived one exists, nothing is loaded and nothing is
         ' reported.
         If File.Exists(fCFile) Then
-            Dim myds As New DataSet
+            Dim myds As DataSet
 
             ' Read XML file
             Try
@@ -681,7 +681,7 @@ Partial Public Class frmMain
 
             'SEND HEADERS
             If myds.Tables.Contains("HEADERS") Then
-                Dim dtH As New DataTable
+                Dim dtH As DataTable
 
                 dtH = myds.Tables("HEADERS")
                 ' An ArrayList sends no change notifications to a bound grid. The grid is unbound
@@ -755,13 +755,13 @@ Partial Public Class frmMain
             ' declaration gives .xml, and both a bare <BODY> and <HEAD> tag give .html. A body tag
             ' with attributes does not match, so such a page gets .txt.
             If ResponseText.ToUpper.IndexOf("<?XML VERSION") > -1 Then
-                fileName = GetWorkingDirectory() & guidresult.ToString & ".xml"
+                fileName = GetWorkingDirectory() & guidresult & ".xml"
 
             ElseIf ResponseText.ToUpper().IndexOf("<BODY>") > -1 AndAlso ResponseText.ToUpper().IndexOf("<HEAD>") > -1 Then
-                fileName = GetWorkingDirectory() & guidresult.ToString & ".html"
+                fileName = GetWorkingDirectory() & guidresult & ".html"
 
             Else
-                fileName = GetWorkingDirectory() & guidresult.ToString & ".txt"
+                fileName = GetWorkingDirectory() & guidresult & ".txt"
 
             End If
 
