@@ -1,7 +1,7 @@
 Namespace cnet
     ''' <summary>
-    ''' The info object frmMain creates before it writes the program log (frmMain.8.vb:326,
-    ''' frmMain__1_.vb:258,272); it uses no member of it.
+    ''' The info object frmMain creates before it writes the program log (MenuItem32_Click,
+    ''' SaveProgramLogToolStripMenuItem_Click); it uses no member of it.
     ''' </summary>
     Public Class LORVATROInfo
     End Class

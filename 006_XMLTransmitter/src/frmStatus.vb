@@ -1,5 +1,5 @@
 ''' <summary>
-''' A small window for a status text. frmMain creates one in a field (frmMain.vb:250) and uses
+''' A small window for a status text. frmMain creates one in a field (f, in frmMain.vb) and uses
 ''' nothing of it.
 ''' </summary>
 Public Class frmStatus
