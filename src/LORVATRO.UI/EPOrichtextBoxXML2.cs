@@ -80,17 +80,17 @@ namespace LORVATRO.UI
             ToolStripMenuItem2.Click += delegate { Format(rtx2); };
             CheckXML.Click += delegate { ValidateXML(); };
             ToolStripMenuItemValidateXML.Click += delegate { Validate(rtx2, FileName2); };
-            ToolStripMenuItem5.Click += delegate { rtx.Text = rtx.Text.Replace("\r", "").Replace("\n", ""); };
+            ToolStripMenuItem5.Click += delegate { SetText(rtx, rtx.Text.Replace("\r", "").Replace("\n", "")); };
             toolSave.Click += delegate { if (string.IsNullOrEmpty(FileName1)) Save1(); else Save1(FileName1); };
             toolSaveAs.Click += delegate { Save1(); };
             ToolStripMenuItem3.Click += delegate { if (string.IsNullOrEmpty(FileName2)) SaveAs(rtx2); else Write(rtx2, FileName2); };
             ToolStripMenuItem7.Click += delegate { SaveAs(rtx2); };
             ToolStripMenuItem10.Click += delegate { LoadSTREAM1(string.IsNullOrEmpty(FileName1) ? StrOriginalFile : FileName1); };
-            HTMLUnicodeEncodingToolStripMenuItem.Click += delegate { rtx.Text = ClassSharedFunctions.ConvertToHTML_(rtx.Text); };
-            ToolStripMenuItem8.Click += delegate { rtx2.Text = ClassSharedFunctions.ConvertToHTML_(rtx2.Text); };
+            HTMLUnicodeEncodingToolStripMenuItem.Click += delegate { SetText(rtx, ClassSharedFunctions.ConvertToHTML_(rtx.Text)); };
+            ToolStripMenuItem8.Click += delegate { SetText(rtx2, ClassSharedFunctions.ConvertToHTML_(rtx2.Text)); };
             HTMLUnicodecharEncodingToolStripMenuItem.Click += delegate { rtx.SelectedText = ClassSharedFunctions.ConvertToHTML_(rtx.SelectedText); };
             ToolStripMenuItem9.Click += delegate { rtx2.SelectedText = ClassSharedFunctions.ConvertToHTML_(rtx2.SelectedText); };
-            HTMLUnicodeEncodingToolStripMenuItemAll.Click += delegate { rtx.Text = ClassSharedFunctions.ConvertToHTML_(System.Security.SecurityElement.Escape(rtx.Text)); };
+            HTMLUnicodeEncodingToolStripMenuItemAll.Click += delegate { SetText(rtx, ClassSharedFunctions.ConvertToHTML_(System.Security.SecurityElement.Escape(rtx.Text))); };
             FindToolStripMenuItem.Click += delegate { Find(); };
             mnuItemTransformation.Click += delegate { XSLT = !XSLT; };
             foreach (ToolStripItem item in FontToolStripMenuItem.DropDownItems)
@@ -103,7 +103,7 @@ namespace LORVATRO.UI
                 item.Click += (s, e) => rtx.ForeColor = Color.FromName(item.Text);
             OpenXMLEditorToolStripMenuItem.Click += delegate { OpenEditor(FileName1, rtx); };
             ToolStripMenuItem11.Click += delegate { OpenEditor(FileName2, rtx2); };
-            ClearValuesFromElementsToolStripMenuItem.Click += delegate { rtx.Text = new EPOXML.EPOXML().ClearValueString(rtx.Text); };
+            ClearValuesFromElementsToolStripMenuItem.Click += delegate { SetText(rtx, new EPOXML.EPOXML().ClearValueString(rtx.Text)); };
 
             btnOpenFile.Click += delegate
             {
@@ -198,7 +198,7 @@ namespace LORVATRO.UI
         {
             fileName = CleanPath(fileName);
             using (StreamReader reader = new StreamReader(fileName, true))
-                rtx.Text = reader.ReadToEnd();
+                SetText(rtx, reader.ReadToEnd());
             FileName1 = fileName;
         }
 
@@ -327,7 +327,15 @@ namespace LORVATRO.UI
             XmlTextWriter w = new XmlTextWriter(text) { Formatting = Formatting.Indented };
             doc.WriteTo(w);
             w.Flush();
-            box.Text = text.ToString();
+            SetText(box, text.ToString());
+        }
+
+        /// <summary>Replaces the text of box. A changed text first drops the selection: Mono's RichTextBox empties the box, and
+        /// hides its scroll bar, before it drops the selection, and drawing the old selection on the empty line ends the program.</summary>
+        private static void SetText(RichTextBox box, string text)
+        {
+            if (box.Text != text) box.Select(0, 0);
+            box.Text = text;
         }
 
         private ToolTip report;

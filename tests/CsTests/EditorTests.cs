@@ -1,4 +1,6 @@
+using System;
 using System.IO;
+using System.Threading;
 using System.Windows.Forms;
 using LORVATRO.UI;
 using Xunit;
@@ -34,6 +36,29 @@ public class EditorTests
         editor.rtx.Text = "<a><b x=\"1\">t</b></a>";
         editor.FormatXML1(true);
         Assert.Equal("<a>\n  <b x=\"1\">t</b>\n</a>", editor.rtx.Text.Replace("\r", ""));
+    }
+
+    [Fact]
+    public void FormatWhileSelectionIsShownKeepsTheBoxDrawable()
+    {
+        Exception error = null;
+        ThreadExceptionEventHandler record = (s, e) => error = e.Exception;
+        Application.ThreadException += record;
+        var editor = new EPOrichtextBoxXML2 { Dock = DockStyle.Fill };
+        using (var form = new Form { Width = 250 })
+        {
+            form.Controls.Add(editor);
+            form.Show();
+            editor.rtx.Text = "<Note><A>Gruesse</A><B>Preis 5</B><C>x</C></Note>";
+            editor.rtx.Focus();
+            editor.rtx.Select(1, 4);
+            Application.DoEvents();
+            editor.FormatXML1(true);
+            Application.DoEvents();
+        }
+        Application.ThreadException -= record;
+        Assert.Null(error);
+        Assert.StartsWith("<Note>\n  <A>", editor.rtx.Text.Replace("\r", ""));
     }
 
     [Fact]
